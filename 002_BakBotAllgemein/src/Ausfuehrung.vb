@@ -149,6 +149,40 @@ Public Class Ausfuehrung
 		oDaysXMLElement.AppendChild(oXMLElement)
 	End Sub
 
+	''' <summary>
+	''' Liest die Ausführungsdaten aus einem mit NachXML erzeugten Element
+	''' </summary>
+	Public Sub VonXML(ByVal oScheduleTypeXMLElement As System.Xml.XmlElement)
+		Dim oXMLNode As System.Xml.XmlNode
+		Dim i As Integer, sMonate() As String
+
+		bBeimStarten = (oScheduleTypeXMLElement.GetAttribute("OnStartup") = "1")
+		bZyklisch = (oScheduleTypeXMLElement.GetAttribute("Periodical") = "1")
+		AusfuehrungsArt = CInt(oScheduleTypeXMLElement.GetAttribute("Type"))
+		dtAusfuehrungsStart = DateTime.ParseExact(oScheduleTypeXMLElement.GetAttribute("StartTime"), "yyyyMMddHHmm", Globalization.CultureInfo.InvariantCulture)
+		ZeitTaeglich = ZeitNachTimespan(oScheduleTypeXMLElement.GetAttribute("DailyTime"))
+		ZeitMonatlich = ZeitNachTimespan(oScheduleTypeXMLElement.GetAttribute("MonthlyTime"))
+		nIntervall = CInt(oScheduleTypeXMLElement.GetAttribute("Interval"))
+
+		For Each oXMLNode In oScheduleTypeXMLElement.ChildNodes
+			Select Case oXMLNode.Name
+				Case "Days"
+					For Each oTagNode As System.Xml.XmlElement In oXMLNode.ChildNodes
+						i = Array.IndexOf(New String() {"Monday", "Tuesday", "Wednesday", "Thursday", "Friday", "Saturday", "Sunday"}, oTagNode.Name)
+						If i >= 0 Then
+							oTage(i).AusfuehrungsZeit = ZeitNachTimespan(oTagNode.InnerText)
+							oTage(i).bAusfuehren = (oTagNode.GetAttribute("Selected") = "1")
+						End If
+					Next
+				Case "Month"
+					sMonate = oXMLNode.InnerText.Split(","c)
+					For i = 0 To UBound(oMonatsTage)
+						oMonatsTage(i).bAusfuehren = (Array.IndexOf(sMonate, CStr(i + 1)) >= 0)
+					Next i
+			End Select
+		Next
+	End Sub
+
 #End Region
 
 #Region "Ermittlung der nächsten Ausführungszeit"

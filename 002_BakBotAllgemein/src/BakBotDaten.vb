@@ -166,6 +166,19 @@ Public Class BackupVorlageEintrag
     Datei
     DateiAusschluss
     Registry
+    ' Weitere Namen der Anwendung; gespeichert werden nur 0, 1 und 2
+    eBackup = Datei
+    VorlageDatei = Datei
+    Ausschluss = DateiAusschluss
+    eAusschluss = DateiAusschluss
+    Filter = DateiAusschluss
+    eRegistry = Registry
+    ' Symbolplätze der Listen in der Reihenfolge der Typen
+    Ordner = DateiAusschluss
+    Befehl = Registry
+    SQL = Datei
+    Script = DateiAusschluss
+    Vorlage = Registry
   End Enum
 
   Private m_EintragTyp As BackupVorlageEintragTyp

@@ -15,6 +15,7 @@ Public Enum ArchivFormat As Integer
     Zip = 0
     SevenZip = 1
     Extern = 2
+    FolderTimestamps = Extern   ' Programm schreibt in einen Ordner mit Zeitstempel
 End Enum
 ''' <summary>
 ''' ZipArchivierung maps these to Xceed levels, and any other value is treated as Normal.
@@ -38,6 +39,7 @@ Public Enum AusfuehrungsTyp As Integer
     Woechentlich = 1
     Monatlich = 2
     Intervall = 3
+    ZeitPlan = Intervall    ' nächster Lauf hängt vom Startzeitpunkt ab
 End Enum
 Public Enum SicherungsTyp As Integer
     Vollstaendig = 0
