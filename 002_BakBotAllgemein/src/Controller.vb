@@ -35,10 +35,10 @@ Public Class Controller
     ''' Instance fields are initialised in declaration order, so sApplikationsverzeichnis must stay
     ''' above the paths built from it.
     ''' </summary>
-    Private m_sJobsStatusDatei As String = Path.Combine(sApplikationsverzeichnis, "Jobs.xml")
-    Private m_sTracedatei As String = Path.Combine(sApplikationsverzeichnis, "BakBot.log")
-    Private m_sSpiegelungenStatusDatei As String = Path.Combine(sApplikationsverzeichnis, "Mirrors.xml")
-    Private m_sSpiegelungenLogDatei As String = Path.Combine(sApplikationsverzeichnis, "Mirrors.log")
+    Friend m_sJobsStatusDatei As String = Path.Combine(sApplikationsverzeichnis, "Jobs.xml")
+    Friend m_sTracedatei As String = Path.Combine(sApplikationsverzeichnis, "BakBot.log")
+    Friend m_sSpiegelungenStatusDatei As String = Path.Combine(sApplikationsverzeichnis, "Mirrors.xml")
+    Friend m_sSpiegelungenLogDatei As String = Path.Combine(sApplikationsverzeichnis, "Mirrors.log")
 
     Public ReadOnly Property sJobsStatusDatei As String
         Get
