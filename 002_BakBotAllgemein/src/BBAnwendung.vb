@@ -63,13 +63,21 @@ Public Class BBAnwendung
         Trace.Listeners.Add(New TraceDateiListener(oController.sTracedatei))
 
         _bErsterAufruf = Not File.Exists(m_sEinstellungsdatei)
-        If Not _bErsterAufruf Then m_oEinstellungen.Lesen(m_sEinstellungsdatei)
+        EinstellungenLaden()
+
+        LizenzPruefen()
+    End Sub
+
+    ''' <summary>
+    ''' Liest die Einstellungsdatei (falls vorhanden) neu; der Dienst ruft dies bei SettingsChanged.
+    ''' </summary>
+    Public Sub EinstellungenLaden()
+        m_oEinstellungen = New Config
+        If File.Exists(m_sEinstellungsdatei) Then m_oEinstellungen.Lesen(m_sEinstellungsdatei)
         oConfig = m_oEinstellungen.oConfig
         oJobs = m_oEinstellungen.oJobs
         oSpiegelungen = m_oEinstellungen.oSpiegelungen
         oController.MailServerInititalisieren(oConfig)
-
-        LizenzPruefen()
     End Sub
 
     Public Sub EinstellungenSpeichern()

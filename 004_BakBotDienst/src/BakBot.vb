@@ -1,0 +1,91 @@
+Imports System.Threading
+
+''' <summary>
+''' Der Dienst "BakBot": führt die Jobs nach ihrem Zeitplan aus, spiegelt Ordner und beantwortet
+''' die Statusseite. Das Fenster steuert ihn über den Dienst-Manager (Start, Stop, ExecuteCommand).
+''' </summary>
+Public Class BakBot
+    Inherits ServiceBase
+
+    Private m_oAnwendung As BBAnwendung
+    Private m_oJobThreads As JobThreads
+    Private m_oSpiegelungThread As SpiegelungThread
+    Private m_oStatusServerThread As StatusServerThread
+
+    Public Sub New()
+        Me.ServiceName = "BakBot"
+    End Sub
+
+    Public Shared Sub Main()
+        ServiceBase.Run(New BakBot)
+    End Sub
+
+    Protected Overrides Sub OnStart(ByVal args() As String)
+        m_oAnwendung = BBAnwendung.GetInstance
+        m_oAnwendung.oController.oEventLog = New EventLog("Application", ".", "BakBot")
+        m_oJobThreads = New JobThreads(m_oAnwendung.oController)
+        For Each oJob As Job In m_oAnwendung.oJobs
+            If oJob.oAusfuehrung.bBeimStarten Then m_oJobThreads.NeuenThreadErzeugen(oJob, Now, True)
+            If oJob.bAusfuehrbar Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
+        Next
+        SpiegelungStarten()
+        m_oStatusServerThread = New StatusServerThread(m_oAnwendung.oController)
+        m_oStatusServerThread.Start()
+    End Sub
+
+    Protected Overrides Sub OnStop()
+        m_oStatusServerThread.Beenden()
+        m_oSpiegelungThread.Beenden()
+        m_oJobThreads.AlleBeenden()
+    End Sub
+
+    Protected Overrides Sub OnCustomCommand(ByVal command As Integer)
+        Select Case command
+            Case modConsts.BakBotServiceBefehl.StartBackup
+                KickDateienAusfuehren()
+            Case modConsts.BakBotServiceBefehl.CopyNow
+                m_oSpiegelungThread.SpiegelungJetztDurchfuehren()
+            Case modConsts.BakBotServiceBefehl.SettingsChanged
+                EinstellungenUebernehmen()
+        End Select
+    End Sub
+
+    Private Sub SpiegelungStarten()
+        m_oSpiegelungThread = New SpiegelungThread(m_oAnwendung.oController, m_oAnwendung.oSpiegelungen)
+        m_oSpiegelungThread.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Führt die Jobs aus, die das Fenster per Kick-Datei ("&lt;Job-Id&gt;.kick") angefordert hat.
+    ''' </summary>
+    Private Sub KickDateienAusfuehren()
+        Dim sDatenPfad As String = Path.GetDirectoryName(m_oAnwendung.oController.sJobsStatusDatei)
+        For Each sDatei As String In Directory.GetFiles(sDatenPfad, "*.kick")
+            For Each oJob As Job In m_oAnwendung.oJobs
+                If oJob.Id = Path.GetFileNameWithoutExtension(sDatei) Then m_oJobThreads.NeuenThreadErzeugen(oJob, Now, True)
+            Next
+            File.Delete(sDatei)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Liest die Einstellungen neu, gibt geänderte Jobs an ihre wartenden Threads weiter, plant
+    ''' neue Jobs ein und startet die Spiegelung mit den neuen Einstellungen.
+    ''' </summary>
+    Private Sub EinstellungenUebernehmen()
+        m_oAnwendung.EinstellungenLaden()
+        For Each oJob As Job In m_oAnwendung.oJobs
+            Dim bGefunden As Boolean = False
+            For Each oJobThread As JobThread In m_oJobThreads.Liste
+                If oJobThread.oJob.Id = oJob.Id Then
+                    oJobThread.DatenAendern(oJob)
+                    bGefunden = True
+                End If
+            Next
+            If Not bGefunden AndAlso oJob.bAusfuehrbar Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
+        Next
+        m_oSpiegelungThread.Beenden()
+        SpiegelungStarten()
+    End Sub
+
+End Class
