@@ -469,7 +469,7 @@ Public Class JobThread
 
             ' Wenn keine Dateien gesichert wurden, dann die erzeugte Log-Datei wieder löschen
             If oZip.AnzahlGesicherteDateien = 0 Then
-                AlleDateienDesJobsLoeschen(".log")
+                Controller.DateiOderOrdnerEntfernen(Path.ChangeExtension(m_sArchivdatei, "log"))
             End If
 
             ' JobBeendet must come first. It sets Zustand to Beendet and sets iErgebnis, which
