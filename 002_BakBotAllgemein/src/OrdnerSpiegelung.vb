@@ -64,7 +64,7 @@ Public Class OrdnerSpiegelung
             Next
         End If
 
-        ' Neue und geänderte Dateien kopieren (Größe oder Änderungszeit weicht ab)
+        ' Neue und geänderte Dateien kopieren (Größe oder Änderungszeit weicht ab); Copy behält die Änderungszeit
         For Each sDatei As String In Directory.GetFiles(sQuelle)
             Dim oQuelle As New FileInfo(sDatei)
             Dim oZiel As New FileInfo(Path.Combine(sZiel, oQuelle.Name))
@@ -73,7 +73,6 @@ Public Class OrdnerSpiegelung
                 Try
                     If oZiel.Exists Then Controller.SchreibschutzEntfernen(oZiel.FullName)
                     oQuelle.CopyTo(oZiel.FullName, True)
-                    File.SetLastWriteTimeUtc(oZiel.FullName, oQuelle.LastWriteTimeUtc)
                     nAnzahlKopiert += 1
                     Log("Kopiert: " & sDatei)
                 Catch ex As IOException
