@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Verteilt die Dateien eines Jobs auf ihre Laufwerke. 7-Zip läuft je Laufwerk mit dem
+''' Verteilt die Dateien eines Jobs auf ihre Laufwerke. 7-Zip läuft je Laufwerk mit der
 ''' Laufwerkswurzel als Arbeitsordner, daher stehen die Pfade relativ zur Wurzel in den Listen.
 ''' </summary>
 Public Class SevenZip
