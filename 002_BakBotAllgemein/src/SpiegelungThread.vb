@@ -53,7 +53,7 @@ Public Class SpiegelungThread
             Dim bSofortStart As Boolean = False
             Dim nWaitHandle As Integer
 
-            Dim sLogdateiname As String = Path.Combine(m_oController.sApplikationsverzeichnis, "Mirrors.log")
+            Dim sLogdateiname As String = m_oController.sSpiegelungenLogDatei
             If m_oSpiegelungen.bLogdateiSchreiben = True Then
                 Dim fs As FileStream = New FileStream(sLogdateiname, FileMode.Create, FileAccess.ReadWrite, FileShare.ReadWrite)
                 m_oLogStreamWriter = New StreamWriter(fs)

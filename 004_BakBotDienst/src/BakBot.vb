@@ -76,7 +76,7 @@ Public Class BakBot
         m_oAnwendung.EinstellungenLaden()
         For Each oJob As Job In m_oAnwendung.oJobs
             Dim bGefunden As Boolean = False
-            For Each oJobThread As JobThread In m_oJobThreads.Liste
+            For Each oJobThread As JobThread In m_oJobThreads
                 If oJobThread.oJob.Id = oJob.Id Then
                     oJobThread.DatenAendern(oJob)
                     bGefunden = True
