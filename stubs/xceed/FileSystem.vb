@@ -2,8 +2,8 @@
 Namespace Xceed.FileSystem
 
     Public MustInherit Class AbstractFile
-        Public Overridable Property Attributes As FileAttributes = FileAttributes.Normal
-        Friend Overridable Property Geaendert As Date = Date.Now
+        Public Overridable Property Attributes As FileAttributes
+        Friend Overridable Property Geaendert As Date
 
         Public MustOverride Function OpenWrite(ByVal bUeberschreiben As Boolean) As Stream
 
@@ -15,8 +15,8 @@ Namespace Xceed.FileSystem
     End Class
 
     Public MustInherit Class AbstractFolder
-        Friend Overridable Property Attribute As FileAttributes = FileAttributes.Directory
-        Friend Overridable Property Geaendert As Date = Date.Now
+        Friend Overridable Property Attribute As FileAttributes
+        Friend Overridable Property Geaendert As Date
 
         Public MustOverride ReadOnly Property Exists As Boolean
         Public MustOverride Function GetFolder(ByVal sName As String) As AbstractFolder

@@ -54,42 +54,38 @@ Namespace Xceed.Zip
         End Sub
 
         Public Sub EndUpdate()
-            Using oZip As New Ionic.Zip.ZipFile()
-                oZip.UseZip64WhenSaving = Ionic.Zip.Zip64Option.AsNecessary
-                oZip.CompressionMethod = Ionic.Zip.CompressionMethod.Deflate   ' auch für Deflated64
-                Select Case DefaultCompressionLevel
-                    Case Xceed.Compression.CompressionLevel.None : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.None
-                    Case Xceed.Compression.CompressionLevel.Lowest : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestSpeed
-                    Case Xceed.Compression.CompressionLevel.Highest : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestCompression
-                    Case Else : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.Default
-                End Select
-                If Not String.IsNullOrEmpty(DefaultEncryptionPassword) Then oZip.Password = DefaultEncryptionPassword
-                If SplitSize > 0 Then oZip.MaxOutputSegmentSize64 = SplitSize
-                For Each oOrdner As ZipOrdner In m_oOrdner.Values
-                    Dim oEintrag As Ionic.Zip.ZipEntry = oZip.AddDirectoryByName(oOrdner.m_sPfad)
-                    oEintrag.Attributes = oOrdner.Attribute Or FileAttributes.Directory
-                    oEintrag.LastModified = oOrdner.Geaendert
-                Next
-                For Each oDatei As ZipDatei In m_oDateien.Values
-                    Dim sTemp As String = oDatei.m_sTemp
-                    Dim oEintrag As Ionic.Zip.ZipEntry = oZip.AddEntry(oDatei.m_sPfad,
-                        Function(sName As String) If(File.Exists(sTemp), File.OpenRead(sTemp), CType(New MemoryStream(), Stream)),
-                        Sub(sName As String, oStream As Stream) oStream.Close())
-                    oEintrag.Attributes = oDatei.Attributes
-                    oEintrag.LastModified = oDatei.Geaendert
-                Next
-                oZip.Save(m_sArchiv)
-                ' Teile numerisch benennen: a.z01, a.z02, a.zip -> a.zip.001, a.zip.002, a.zip.003
-                Dim nTeile As Integer = oZip.NumberOfSegmentsForMostRecentSave
-                If SplitNameFormat = SplitNameFormat.Numeric AndAlso nTeile > 1 Then
-                    For i As Integer = 1 To nTeile
-                        Dim sTeil As String = If(i = nTeile, m_sArchiv, Path.ChangeExtension(m_sArchiv, ".z" & i.ToString("00")))
-                        File.Move(sTeil, m_sArchiv & "." & i.ToString("000"))
+            Try
+                Using oZip As New Ionic.Zip.ZipFile()
+                    oZip.UseZip64WhenSaving = Ionic.Zip.Zip64Option.AsNecessary
+                    oZip.CompressionMethod = Ionic.Zip.CompressionMethod.Deflate   ' auch für Deflated64
+                    Select Case DefaultCompressionLevel
+                        Case Xceed.Compression.CompressionLevel.None : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.None
+                        Case Xceed.Compression.CompressionLevel.Lowest : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestSpeed
+                        Case Xceed.Compression.CompressionLevel.Highest : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestCompression
+                        Case Else : oZip.CompressionLevel = Ionic.Zlib.CompressionLevel.Default
+                    End Select
+                    If Not String.IsNullOrEmpty(DefaultEncryptionPassword) Then oZip.Password = DefaultEncryptionPassword
+                    ' Geteilt in nummerierte Teile: name.z01, name.z02, ..., letzter Teil name.zip
+                    If SplitSize > 0 Then oZip.MaxOutputSegmentSize64 = SplitSize
+                    For Each oOrdner As ZipOrdner In m_oOrdner.Values
+                        Dim oEintrag As Ionic.Zip.ZipEntry = oZip.AddDirectoryByName(oOrdner.m_sPfad)
+                        oEintrag.Attributes = oOrdner.Attribute Or FileAttributes.Directory
+                        oEintrag.LastModified = oOrdner.Geaendert
                     Next
-                End If
-            End Using
-            If m_sTempOrdner IsNot Nothing Then Directory.Delete(m_sTempOrdner, True)
-            m_sTempOrdner = Nothing
+                    For Each oDatei As ZipDatei In m_oDateien.Values
+                        Dim sTemp As String = oDatei.m_sTemp
+                        Dim oEintrag As Ionic.Zip.ZipEntry = oZip.AddEntry(oDatei.m_sPfad,
+                            Function(sName As String) If(File.Exists(sTemp), File.OpenRead(sTemp), CType(New MemoryStream(), Stream)),
+                            Sub(sName As String, oStream As Stream) oStream.Close())
+                        oEintrag.Attributes = oDatei.Attributes
+                        oEintrag.LastModified = oDatei.Geaendert
+                    Next
+                    oZip.Save(m_sArchiv)
+                End Using
+            Finally
+                If m_sTempOrdner IsNot Nothing Then Directory.Delete(m_sTempOrdner, True)
+                m_sTempOrdner = Nothing
+            End Try
         End Sub
 
         Public Overrides ReadOnly Property Exists As Boolean
@@ -151,6 +147,7 @@ Namespace Xceed.Zip
         Friend Sub New(ByVal oArchiv As ZipArchive, ByVal sPfad As String)
             m_oArchiv = oArchiv
             m_sPfad = sPfad
+            Geaendert = Date.Now
         End Sub
 
         Public Overrides ReadOnly Property Exists As Boolean
@@ -180,6 +177,7 @@ Namespace Xceed.Zip
         Friend Sub New(ByVal sPfad As String, ByVal sTemp As String)
             m_sPfad = sPfad
             m_sTemp = sTemp
+            Geaendert = Date.Now
         End Sub
 
         Public Overrides Function OpenWrite(ByVal bUeberschreiben As Boolean) As Stream
