@@ -45,11 +45,13 @@ Namespace Xceed.Ftp
     End Class
 
     ''' <summary>
-    ''' Eine FTP-Sitzung: Connect öffnet die Verbindung, Login meldet an (ohne Benutzer anonym).
+    ''' Eine FTP-Sitzung: Connect prüft den Server, Login meldet an (ohne Benutzer anonym).
     ''' Dateinamen und Ordner gelten relativ zum aktuellen Ordner auf dem Server.
     ''' </summary>
     Public Class FtpClient
-        Private m_oSitzung As Sitzung
+        Private m_oSitzung As FluentFTP.FtpClient
+        Private m_sHost As String
+        Private m_nPort As Integer
 
         Public Property PassiveTransfer As Boolean = True
 
@@ -59,11 +61,14 @@ Namespace Xceed.Ftp
             End Get
         End Property
 
+        ' Prüft, ob der Server erreichbar ist; die Sitzung beginnt mit Login
         Public Sub Connect(ByVal sHost As String, ByVal nPort As Integer)
+            m_sHost = sHost
+            m_nPort = nPort
             Aufruf(Sub()
-                       m_oSitzung = New Sitzung(sHost, nPort)
-                       m_oSitzung.Config.DataConnectionType = If(PassiveTransfer, FtpDataConnectionType.PASV, FtpDataConnectionType.PORT)
-                       m_oSitzung.Connect()
+                       Using oVerbindung As New Sockets.TcpClient()
+                           oVerbindung.Connect(sHost, nPort)
+                       End Using
                    End Sub)
         End Sub
 
@@ -72,7 +77,11 @@ Namespace Xceed.Ftp
         End Sub
 
         Public Sub Login(ByVal sBenutzer As String, ByVal sPasswort As String)
-            Aufruf(Sub() m_oSitzung.Anmelden(sBenutzer, sPasswort))
+            Aufruf(Sub()
+                       m_oSitzung = New FluentFTP.FtpClient(m_sHost, sBenutzer, sPasswort, m_nPort, Nothing, Nothing)
+                       m_oSitzung.Config.DataConnectionType = If(PassiveTransfer, FtpDataConnectionType.PASV, FtpDataConnectionType.PORT)
+                       m_oSitzung.Connect()
+                   End Sub)
         End Sub
 
         Public Sub Disconnect()
@@ -83,8 +92,12 @@ Namespace Xceed.Ftp
             Aufruf(Sub() m_oSitzung.SetWorkingDirectory(sOrdner))
         End Sub
 
+        ' Wechselt in den übergeordneten Ordner des aktuellen Ordners (FluentFTP lehnt ".." ab)
         Public Sub ChangeToParentFolder()
-            Aufruf(Sub() m_oSitzung.SetWorkingDirectory(".."))
+            Aufruf(Sub()
+                       Dim sOrdner As String = m_oSitzung.GetWorkingDirectory().TrimEnd("/"c)
+                       m_oSitzung.SetWorkingDirectory(If(sOrdner.LastIndexOf("/"c) > 0, sOrdner.Substring(0, sOrdner.LastIndexOf("/"c)), "/"))
+                   End Sub)
         End Sub
 
         Public Function GetCurrentFolder() As String
@@ -174,23 +187,6 @@ Namespace Xceed.Ftp
                 End If
                 Throw New FtpException(ex.GetBaseException().Message, ex)
             End Try
-        End Sub
-    End Class
-
-    ' FluentFTP-Verbindung, bei der die Anmeldung erst mit Login geschieht
-    Friend Class Sitzung
-        Inherits FluentFTP.FtpClient
-
-        Friend Sub New(ByVal sHost As String, ByVal nPort As Integer)
-            MyBase.New(sHost, nPort, Nothing, Nothing)
-        End Sub
-
-        Protected Overrides Sub Authenticate()
-        End Sub
-
-        Friend Sub Anmelden(ByVal sBenutzer As String, ByVal sPasswort As String)
-            Credentials = New NetworkCredential(sBenutzer, sPasswort)
-            MyBase.Authenticate(sBenutzer, sPasswort, Nothing)
         End Sub
     End Class
 
