@@ -228,7 +228,7 @@ Public Class ZipArchivierung
         Dim sUnterverzeichnis As String
 
         sDateisystemRoot = Path.GetPathRoot(sDateisystemOrdner)
-        sDateisystemRel = sDateisystemOrdner.Replace(sDateisystemRoot, "")
+        sDateisystemRel = sDateisystemOrdner.Substring(sDateisystemRoot.Length)
         If sDateisystemRel = "" Then
             Return m_oZipArchiv
         End If
