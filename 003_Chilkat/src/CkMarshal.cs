@@ -3,7 +3,7 @@ using System.Runtime.InteropServices;
 
 namespace Chilkat;
 
-public class CkMarshal
+public partial class CkMarshal
 {
 	public static unsafe void* ManagedToUnmanaged(byte[] x, int* length)
 	{

@@ -7,7 +7,7 @@ namespace Chilkat {
 	/// through the pointer held in m_zip, so nothing here checks that the pointer is non-null
 	/// before a call.
 	/// </summary>
-	public class Zip : IDisposable
+	public partial class Zip : IDisposable
 	{
 		// Delegates for event handlers (if any)
 		public delegate void AbortCheckEventHandler(object sender, EventArgs args);
