@@ -493,6 +493,73 @@ namespace Chilkat
         }
 
         /// <summary>
+        /// The sender's address.
+        /// </summary>
+        public unsafe string From
+        {
+            set {
+                XString x = default;
+                CkMarshal.StringToX(value, &x);
+                Module1.Email_PutFrom(m_email,&x);
+                Module1.bqw(&x);
+            }
+        }
+
+        public unsafe string Subject
+        {
+            get {
+                XString x = default;
+                Module1.Email_GetSubject(m_email,&x);
+                string value = CkMarshal.XToString(&x);
+                Module1.bqw(&x);
+                return value;
+            }
+            set {
+                XString x = default;
+                CkMarshal.StringToX(value, &x);
+                Module1.Email_PutSubject(m_email,&x);
+                Module1.bqw(&x);
+            }
+        }
+
+        /// <summary>
+        /// The plain-text body.
+        /// </summary>
+        public unsafe string Body
+        {
+            set {
+                XString x = default;
+                CkMarshal.StringToX(value, &x);
+                Module1.Email_PutBody(m_email,&x);
+                Module1.bqw(&x);
+            }
+        }
+
+        /// <summary>
+        /// Adds recipients from a list separated by commas or semicolons.
+        /// </summary>
+        public unsafe bool AddMultipleTo(string recipients)
+        {
+            XString x = default;
+            CkMarshal.StringToX(recipients, &x);
+            bool vtResult = Module1.Email_AddMultipleTo(m_email,&x);
+            Module1.bqw(&x);
+            return vtResult;
+        }
+
+        /// <summary>
+        /// Attaches a file. Returns false if the file does not exist.
+        /// </summary>
+        public unsafe bool AddFileAttachment(string path)
+        {
+            XString x = default;
+            CkMarshal.StringToX(path, &x);
+            bool vtResult = Module1.Email_AddFileAttachment(m_email,&x);
+            Module1.bqw(&x);
+            return vtResult;
+        }
+
+        /// <summary>
         /// Suppresses finalization for this object and then calls Finalize on it directly through
         /// reflection, so finalization runs now, on this thread, rather than later on the finalizer
         /// thread. The same method appears on every class in this file.

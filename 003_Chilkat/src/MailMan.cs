@@ -245,6 +245,67 @@ namespace Chilkat {
 		}
 
 		// 
+		//     The SMTP server used for sending mail.
+		//  
+		public unsafe string SmtpHost {
+			set {
+				XString x = default;
+				CkMarshal.StringToX(value, &x);
+				Module1.MailMan_PutSmtpHost(m_man,&x);
+				Module1.bqw(&x);
+			}
+		}
+
+		// 
+		//     The login for the SMTP server. If empty, no login is done.
+		//  
+		public unsafe string SmtpUsername {
+			set {
+				XString x = default;
+				CkMarshal.StringToX(value, &x);
+				Module1.MailMan_PutSmtpUsername(m_man,&x);
+				Module1.bqw(&x);
+			}
+		}
+
+		// 
+		//     The password for the SMTP login.
+		//  
+		public unsafe string SmtpPassword {
+			set {
+				XString x = default;
+				CkMarshal.StringToX(value, &x);
+				Module1.MailMan_PutSmtpPassword(m_man,&x);
+				Module1.bqw(&x);
+			}
+		}
+
+		// 
+		//     The reason the last method failed.
+		//  
+		public unsafe string LastErrorText {
+			get {
+				XString x = default;
+				Module1.MailMan_GetLastErrorText(m_man,&x);
+				string s = CkMarshal.XToString(&x);
+				Module1.bqw(&x);
+				return s;
+			}
+		}
+
+		// 
+		//     Unlocks the component. Returns True if the unlock code was accepted.
+		//  
+		[return:MarshalAs(UnmanagedType.U1)]
+		public unsafe bool UnlockComponent(string unlockCode) {
+			XString x = default;
+			CkMarshal.StringToX(unlockCode, &x);
+			bool retval = Module1.MailMan_UnlockComponent(m_man,&x);
+			Module1.bqw(&x);
+			return retval;
+		}
+
+		// 
 		//     Empties the list of bad email addresses that may be retrieved by calling GetBadEmailAddresses.
 		//  
 		public unsafe void ClearBadEmailAddresses() {
