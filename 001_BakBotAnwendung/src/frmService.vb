@@ -135,11 +135,11 @@ Partial Public Class frmService
             txtPasswort2.Text = PASSWORT_LEER
 
             Select Case oServiceConfig.StartArt
-                Case ServiceController.ServiceStartType.SERVICE_AUTO_START
+                Case Win32Api.SERVICE_AUTO_START
                     rbnAutomatisch.Checked = True
-                Case ServiceController.ServiceStartType.SERVICE_DEMAND_START
+                Case Win32Api.SERVICE_DEMAND_START
                     rbnManuell.Checked = True
-                Case ServiceController.ServiceStartType.SERVICE_DISABLED
+                Case Win32Api.SERVICE_DISABLED
                     rbnDeaktiviert.Checked = True
                 ' Any start type not listed above is shown as disabled.
                 Case Else
@@ -165,11 +165,11 @@ Partial Public Class frmService
             oServiceConfigFormular.sPasswort = txtPasswort1.Text
 
             If rbnAutomatisch.Checked = True Then
-                oServiceConfigFormular.StartArt = ServiceController.ServiceStartType.SERVICE_AUTO_START
+                oServiceConfigFormular.StartArt = Win32Api.SERVICE_AUTO_START
             ElseIf rbnManuell.Checked = True Then
-                oServiceConfigFormular.StartArt = ServiceController.ServiceStartType.SERVICE_DEMAND_START
+                oServiceConfigFormular.StartArt = Win32Api.SERVICE_DEMAND_START
             ElseIf rbnDeaktiviert.Checked = True Then
-                oServiceConfigFormular.StartArt = ServiceController.ServiceStartType.SERVICE_DISABLED
+                oServiceConfigFormular.StartArt = Win32Api.SERVICE_DISABLED
             End If
 
             oServiceConfigFormular.bBenutzerSystemLokal = rbnSystemLokal.Checked

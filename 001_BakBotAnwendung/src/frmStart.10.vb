@@ -5,8 +5,6 @@ Partial Public Class frmStart
 
     Private Delegate Sub BakBotServiceStatusGeaendertDelegate( _
                     ByVal NeuerStatus As modConsts.BakBotServiceStatus)
-    Private Delegate Sub BakBotServiceConfigGeaendertDelegate( _
-                    ByVal NeueConfig As Allgemein.ServiceConfig)
 
     '---------
     '-- FTP --

@@ -571,10 +571,10 @@ Partial Public Class frmStart
                 sAnzeige = String.Format(ResString("ServiceNotInstalled"), sName)
                 pnlServiceStatus.Icon = pnlServiceNichtInstalliert.Icon
             Case Allgemein.modConsts.BakBotServiceStatus.Unknown
-                sAnzeige = String.Format(ResString("ServiceStatusUnknown"), Me.Name)
+                sAnzeige = String.Format(ResString("ServiceStatusUnknown"), sName)
                 pnlServiceStatus.Icon = pnlServiceUnbekannt.Icon
             Case Else
-                sAnzeige = String.Format(ResString("ServiceStatusUnknown"), Me.Name)
+                sAnzeige = String.Format(ResString("ServiceStatusUnknown"), sName)
                 pnlServiceStatus.Icon = pnlServiceUnbekannt.Icon
         End Select
         pnlServiceStatus.Text = sAnzeige
