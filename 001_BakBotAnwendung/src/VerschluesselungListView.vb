@@ -145,8 +145,9 @@ Public Class VerschluesselungListView
 		Dim sDatei As String
 		For Each sDatei In sDateien
 			lviDatei = New ListViewItem()
+			' "0" marks a folder, "1" a file; EintragAktualisieren needs the mark first.
+			If IO.Directory.Exists(sDatei) Then lviDatei.Tag = "0" Else lviDatei.Tag = "1"
 			EintragAktualisieren(lviDatei, sDatei)
-			lviDatei.Tag = sDatei
 			Items.Add(lviDatei)
 		Next sDatei
 	End Sub
