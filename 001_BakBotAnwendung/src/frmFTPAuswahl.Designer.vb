@@ -41,7 +41,7 @@ Partial Class frmFTPAuswahl
         Me.btnHinzufuegen.Name = "btnHinzufuegen"
         Me.btnHinzufuegen.Size = New System.Drawing.Size(75, 23)
         Me.btnHinzufuegen.TabIndex = 2
-        Me.btnHinzufuegen.Text = ResString("FTPAdd")
+        Me.btnHinzufuegen.Text = ResString("Tooltip16")
         '
         'btnSchliessen
         '
@@ -66,7 +66,7 @@ Partial Class frmFTPAuswahl
         Me.Name = "frmFTPAuswahl"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = ResString("CM_FTPBrowseServer")
+        Me.Text = ResString("CM_FTPBrowseServer").TrimEnd("."c)
         Me.ResumeLayout(False)
 
     End Sub

@@ -36,7 +36,7 @@ Partial Class frmVerschluesselung
         Me.btnOrdner.Name = "btnOrdner"
         Me.btnOrdner.Size = New System.Drawing.Size(150, 23)
         Me.btnOrdner.TabIndex = 1
-        Me.btnOrdner.Text = ResString("CryptAddFolder")
+        Me.btnOrdner.Text = ResString("Tooltip10")
         '
         'btnDateien
         '
@@ -44,7 +44,7 @@ Partial Class frmVerschluesselung
         Me.btnDateien.Name = "btnDateien"
         Me.btnDateien.Size = New System.Drawing.Size(150, 23)
         Me.btnDateien.TabIndex = 2
-        Me.btnDateien.Text = ResString("CryptAddFiles")
+        Me.btnDateien.Text = ResString("Tooltip09")
         '
         'txtProtokoll
         '
