@@ -497,6 +497,7 @@ Public Class BakBotCrypt
 
     Dim oToStream As New IO.FileStream(sToFile, IO.FileMode.Create)
     Dim oFromStream As New IO.FileStream(sFromFile, IO.FileMode.Open)
+    Try
 
     m_bChecksum = New Byte(15) {}
     oFromStream.Read(m_bChecksum, 0, m_bChecksum.Length)
@@ -541,6 +542,11 @@ Public Class BakBotCrypt
     oToStream.Close()
     oFromStream.Close()
     oCryptoStream.Close()
+    Finally
+      ' Auch bei falschem Passwort schließen, sonst bleibt die Datei bis zur Garbage Collection gesperrt
+      oToStream.Close()
+      oFromStream.Close()
+    End Try
 
   End Sub
   Public Sub OrdnerUndDateienVerschluesselnAsync(ByVal sOrdner() As String, _

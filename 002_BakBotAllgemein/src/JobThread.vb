@@ -379,7 +379,8 @@ Public Class JobThread
             sStart = ""
             For Each sKey In m_oEnvironmentVariablen.Keys
                 sStart &= sKey & "=" & m_oEnvironmentVariablen(sKey) & vbCrLf
-                oProcessInfo.EnvironmentVariables.Add(sKey, m_oEnvironmentVariablen(sKey))
+                ' StringDictionary liefert die Schlüssel klein; außerhalb von Windows zählt die Schreibweise
+                oProcessInfo.EnvironmentVariables.Add(sKey.ToUpper, m_oEnvironmentVariablen(sKey))
             Next
 
             ' Programm-Parameter hinzufügen
@@ -829,9 +830,10 @@ Public Class JobThread
     Private Sub ListeDateiErzeugen(ByVal sDatei As String, ByVal sListe() As String)
         ' Dateiliste erzeugen
 
-        Dim oStream As New StreamWriter(sDatei, False, System.Text.Encoding.Default)
+        ' UTF-8 ohne BOM: Monos Encoding.Default schreibt ein BOM, das Skripte als Teil des ersten Namens lesen
+        Dim oStream As New StreamWriter(sDatei, False, New System.Text.UTF8Encoding(False))
 
-        ' Overwrites any earlier list and writes in the system's default ANSI code page, one
+        ' Overwrites any earlier list and writes UTF-8, one
         ' entry per line. An entry is quoted when it contains a space; an empty list gives an
         ' empty file.
         For Each s As String In sListe
@@ -926,9 +928,9 @@ Public Class JobThread
                     ' becomes "Name(stamp).zip" and then "Name(stamp)". The timestamp contains
                     ' no dot, so the first dot follows the closing bracket.
                     sGefunden = ArchivNameVonDatei(sDatei)
-                    sGefunden = sGefunden.ToUpper
                     ' sVorhanden is re-sorted after every insert so that BinarySearch stays
-                    ' valid. Upper-casing makes names that differ only in case count once.
+                    ' valid. The name keeps its case: it is the deletion pattern below, and
+                    ' file names are case-sensitive off Windows.
                     If System.Array.BinarySearch(sVorhanden, sGefunden) < 0 Then
                         ' Angabe bisher nicht gefunden
                         iVorhanden = sVorhanden.GetUpperBound(0) + 1
@@ -1043,7 +1045,7 @@ Public Class JobThread
                 VariableSetzen("BB_CONTEXT", sEbene, sParameter, oEnvironment)
                 oProcessInfo.Arguments = sParameter
                 For Each sKey In oEnvironment.Keys
-                    oProcessInfo.EnvironmentVariables.Add(sKey, oEnvironment(sKey))
+                    oProcessInfo.EnvironmentVariables.Add(sKey.ToUpper, oEnvironment(sKey))
                 Next
 
                 oProcessInfo.RedirectStandardOutput = False
@@ -1138,7 +1140,7 @@ Public Class JobThread
                 VariableSetzen("BB_CONTEXT", "0", sParameter, oEnvironment)
                 oProcessInfo.Arguments = sParameter
                 For Each sKey In oEnvironment.Keys
-                    oProcessInfo.EnvironmentVariables.Add(sKey, oEnvironment(sKey))
+                    oProcessInfo.EnvironmentVariables.Add(sKey.ToUpper, oEnvironment(sKey))
                 Next
 
                 oProcessInfo.RedirectStandardOutput = False
