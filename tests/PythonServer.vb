@@ -12,7 +12,9 @@ Public Class PythonServer
     Private ReadOnly m_oProzess As Process
 
     Public Sub New(ByVal sArgumente As String, ByVal nPort As Integer)
-        m_oProzess = Process.Start(New ProcessStartInfo("/usr/bin/python3", sArgumente) With {.UseShellExecute = False})
+        ' Die Protokollzeilen des Servers (stderr) werden gelesen und verworfen
+        m_oProzess = Process.Start(New ProcessStartInfo("/usr/bin/python3", sArgumente) With {.UseShellExecute = False, .RedirectStandardError = True})
+        m_oProzess.BeginErrorReadLine()
         Dim dEnde As Date = Date.Now.AddSeconds(15)
         Do
             Try
