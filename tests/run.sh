@@ -4,10 +4,10 @@ set -uo pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build BakBot.slnx -nologo -v q || exit 1
+log=$(mktemp)
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
-xvfb-run -a mono "$runner" bin/BakBot.Tests.dll -parallel none -noshadow | tee /tmp/bakbot-tests.log
-total=$(grep -aoP 'Total: \K[0-9]+' /tmp/bakbot-tests.log | tail -1)
-failed=$(( $(grep -aoP 'Failed: \K[0-9]+' /tmp/bakbot-tests.log | tail -1) + $(grep -aoP 'Errors: \K[0-9]+' /tmp/bakbot-tests.log | tail -1) ))
-skipped=$(grep -aoP 'Skipped: \K[0-9]+' /tmp/bakbot-tests.log | tail -1)
-echo "$(( ${total:-0} - ${failed:-0} - ${skipped:-0} )) passed, ${failed:-1} failed"
-[ "${total:-0}" -gt 0 ] && [ "${failed:-1}" -eq 0 ]
+xvfb-run -a mono "$runner" bin/BakBot.Tests.dll -parallel none -noshadow | tee "$log"
+n() { grep -aoP "$1: \K[0-9]+" "$log" | tail -1; }
+total=$(n Total); failed=$(( $(n Failed || echo 1) + $(n Errors || echo 0) )); skipped=$(n Skipped)
+echo "$(( ${total:-0} - failed - ${skipped:-0} )) passed, $failed failed"
+[ "${total:-0}" -gt 0 ] && [ "$failed" -eq 0 ]
