@@ -17,7 +17,7 @@ Public Class StatusSocketThread
 
     Public Sub Beenden()
         If Not m_oClient Is Nothing Then
-            m_oClient.GetStream.Close()
+            m_oClient.Close()
         End If
     End Sub
 

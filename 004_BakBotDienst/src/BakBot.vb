@@ -29,12 +29,14 @@ Public Class BakBot
             If oJob.bAusfuehrbar Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
         Next
         SpiegelungStarten()
-        m_oStatusServerThread = New StatusServerThread(m_oAnwendung.oController)
-        m_oStatusServerThread.Start()
+        If m_oAnwendung.oConfig.bStatusServerStarten Then
+            m_oStatusServerThread = New StatusServerThread(m_oAnwendung.oController)
+            m_oStatusServerThread.Start()
+        End If
     End Sub
 
     Protected Overrides Sub OnStop()
-        m_oStatusServerThread.Beenden()
+        If m_oStatusServerThread IsNot Nothing Then m_oStatusServerThread.Beenden()
         m_oSpiegelungThread.Beenden()
         m_oJobThreads.AlleBeenden()
     End Sub
