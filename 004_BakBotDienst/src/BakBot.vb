@@ -23,6 +23,11 @@ Public Class BakBot
     Protected Overrides Sub OnStart(ByVal args() As String)
         m_oAnwendung = BBAnwendung.GetInstance
         m_oAnwendung.oController.oEventLog = New EventLog("Application", ".", "BakBot")
+        ' Wie das Fenster: abgelaufen und nicht registriert, so startet der Dienst nicht
+        If Not m_oAnwendung.bRegistriert And m_oAnwendung.bAbgelaufen Then
+            m_oAnwendung.oController.TraceEventLog(ResString("LicExpired"), EventLogEntryType.Error)
+            Throw New InvalidOperationException(ResString("LicExpired"))
+        End If
         m_oJobThreads = New JobThreads(m_oAnwendung.oController)
         For Each oJob As Job In m_oAnwendung.oJobs
             If oJob.oAusfuehrung.bBeimStarten Then m_oJobThreads.NeuenThreadErzeugen(oJob, Now, True)
