@@ -105,6 +105,7 @@ Public Class DienstTests
         Dim oEintrag As JobStatus = oStatus.Cast(Of JobStatus).Single(Function(o) o.sName = oJob.sName)
         Assert.Equal(JobStatusZustand.Beendet, oEintrag.Zustand)
         Assert.Equal(0L, oEintrag.iErgebnis)
+        Assert.Contains(Directory.GetFiles(Path.Combine(m_sTemp, "scm", "eventlog"), "*", SearchOption.AllDirectories), Function(s) File.ReadAllText(s).Contains(oJob.sName))
 
         Directory.Delete(sArchiv, True)
         m_oAnwendung.KickDateiErzeugen(oJob)

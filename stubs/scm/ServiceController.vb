@@ -46,6 +46,8 @@ Public Class ServiceController
         oStart.UseShellExecute = False
         oStart.EnvironmentVariables("BAKBOT_SCM_NAME") = m_sName
         oStart.EnvironmentVariables("BAKBOT_SCM_DIR") = Dienstregister.Ordner()
+        ' Das Ereignisprotokoll des Dienstes: Dateien im Register-Ordner, sonst verwirft Mono die Einträge
+        If Environment.GetEnvironmentVariable("MONO_EVENTLOG_TYPE") Is Nothing Then oStart.EnvironmentVariables("MONO_EVENTLOG_TYPE") = "local:" & Path.Combine(Dienstregister.Ordner(), "eventlog")
         Process.Start(oStart)
     End Sub
 
