@@ -152,6 +152,7 @@ Partial Public Class BackupVorlagenEintraegeLV
 		GewaehltenEintragBearbeiten()
 	End Sub
 
+	Private m_iRestBreite As Integer
 	''' <summary>
 	''' After every paint in Details view, the last column gets width -2 so it stretches to the
 	''' control's right edge. This is skipped while a label edit is running, from
@@ -165,7 +166,10 @@ Partial Public Class BackupVorlagenEintraegeLV
 		If m.Msg = WM_PAINT Then
 			If Me.View = View.Details And Me.Columns.Count > 0 Then
 				If Not m_bLabelEdit Then
-					Me.Columns(Me.Columns.Count - 1).Width = -2
+					' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+					Dim iRest As Integer = ClientSize.Width
+					For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+					If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
 				End If
 			End If
 		End If

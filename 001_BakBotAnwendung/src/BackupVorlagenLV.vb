@@ -134,6 +134,7 @@ Partial Public Class BackupVorlagenLV
 		Return lviEintrag
 	End Function
 
+	Private m_iRestBreite As Integer
 	Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 		Const WM_PAINT As Int32 = &HF
 		MyBase.WndProc(m)
@@ -141,7 +142,10 @@ Partial Public Class BackupVorlagenLV
 		If m.Msg = WM_PAINT Then
 			If Me.View = View.Details And Me.Columns.Count > 0 Then
 				If Not bLabelEdit Then
-					Me.Columns(Me.Columns.Count - 1).Width = -2
+					' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+					Dim iRest As Integer = ClientSize.Width
+					For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+					If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
 				End If
 			End If
 		End If

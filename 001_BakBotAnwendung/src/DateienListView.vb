@@ -251,6 +251,7 @@ Public Class DateienListView
         End If
     End Sub
 
+    Private m_iRestBreite As Integer
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         MyBase.WndProc(m)
         ' Message 15 is WM_PAINT. After every paint in Details view, the last column is resized to
@@ -261,7 +262,10 @@ Public Class DateienListView
             If Not bLabelEdit Then
                 ' A width of -2 sizes the column to its header, and for the last column it takes
                 ' the remaining width of the list.
-                Me.Columns(Me.Columns.Count - 1).Width = -2
+                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+                Dim iRest As Integer = ClientSize.Width
+                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
             End If
         End If
     End Sub

@@ -112,6 +112,7 @@ Public Class LogListView
     End Sub
 
     '##########################################################################################
+    Private m_iRestBreite As Integer
     Protected Overrides Sub WndProc(ByRef m As Message)
 
         Const WM_PAINT As Integer = &HF
@@ -121,7 +122,10 @@ Public Class LogListView
             If (View = View.Details And Columns.Count > 0) Then
                 ' Width -2 fills the remaining width; with bMitDatum False this is the only
                 ' column.
-                Columns(Columns.Count - 1).Width = -2
+                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+                Dim iRest As Integer = ClientSize.Width
+                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Columns(Columns.Count - 1).Width = -2
             End If
         End If
         MyBase.WndProc(m)

@@ -182,6 +182,7 @@ Public Class SpiegelOrdnerListView
             Next
         End If
     End Sub
+    Private m_iRestBreite As Integer
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
         MyBase.WndProc(m)
@@ -191,7 +192,10 @@ Public Class SpiegelOrdnerListView
         If m.Msg = 15 Then
             If Me.View = View.Details And Me.Columns.Count > 0 Then
                 If Not bLabelEdit Then
-                    Columns.Item(Columns.Count - 1).Width = -2
+                    ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+                    Dim iRest As Integer = ClientSize.Width
+                    For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+                    If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Columns.Item(Columns.Count - 1).Width = -2
                 End If
             End If
         End If

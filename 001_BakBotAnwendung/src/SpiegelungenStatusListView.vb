@@ -122,12 +122,16 @@ Public Class SpiegelungenStatusListView
         EndUpdate()
 
     End Sub
+    Private m_iRestBreite As Integer
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' Unlike the editable lists, this one resizes before the base handles message 15 and needs
         ' no label-edit check.
         If m.Msg = 15 Then
             If Me.View = View.Details And Me.Columns.Count > 0 Then
-                Me.Columns.Item(Columns.Count - 1).Width = -2
+                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+                Dim iRest As Integer = ClientSize.Width
+                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns.Item(Columns.Count - 1).Width = -2
             End If
         End If
         MyBase.WndProc(m)

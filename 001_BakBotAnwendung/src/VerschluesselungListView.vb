@@ -68,6 +68,7 @@ Public Class VerschluesselungListView
 	End Sub
 
 	Private WithEvents m_oContextMenu As ContextMenu
+	Private m_iRestBreite As Integer
 	Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 		MyBase.WndProc(m)
 
@@ -75,7 +76,10 @@ Public Class VerschluesselungListView
 		' remaining width.
 		If m.Msg = &HF Then
 			If Me.View = View.Details And Me.Columns.Count > 0 Then
-				Me.Columns(Me.Columns.Count - 1).Width = -2
+				' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
+				Dim iRest As Integer = ClientSize.Width
+				For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
+				If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
 			End If
 		End If
 	End Sub
