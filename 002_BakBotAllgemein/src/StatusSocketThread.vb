@@ -257,7 +257,7 @@ Public Class StatusSocketThread
             sBody.Append("</body>" & sCRLF & "</html>" & sCRLF)
             sBody.Append(sCRLF)
 
-            sHeader.Append("Content-Length: " & sBody.Length & sCRLF)
+            sHeader.Append("Content-Length: " & Encoding.Default.GetByteCount(sBody.ToString) & sCRLF)
             sHeader.Append(sCRLF)
             sHeader.Append(sBody)
 

@@ -49,8 +49,11 @@ Public Class BakBot
     Protected Overrides Sub OnCustomCommand(ByVal command As Integer)
         Select Case command
             Case modConsts.BakBotServiceBefehl.StartBackup
+                ' Das Fenster speichert vor StartBackup und CopyNow, sendet aber kein SettingsChanged
+                EinstellungenUebernehmen()
                 KickDateienAusfuehren()
             Case modConsts.BakBotServiceBefehl.CopyNow
+                EinstellungenUebernehmen()
                 m_oSpiegelungThread.SpiegelungJetztDurchfuehren()
             Case modConsts.BakBotServiceBefehl.SettingsChanged
                 EinstellungenUebernehmen()
@@ -81,9 +84,13 @@ Public Class BakBot
     ''' </summary>
     Private Sub EinstellungenUebernehmen()
         m_oAnwendung.EinstellungenLaden()
+        ' Über eine Kopie der Liste, da Threads sich selbst entfernen; Threads gelöschter Jobs enden
+        For Each oJobThread As JobThread In New Collections.ArrayList(m_oJobThreads)
+            If Not m_oAnwendung.oJobs.Cast(Of Job).Any(Function(o) o.Id = oJobThread.oJob.Id) Then oJobThread.Beenden()
+        Next
         For Each oJob As Job In m_oAnwendung.oJobs
             Dim bGefunden As Boolean = False
-            For Each oJobThread As JobThread In m_oJobThreads
+            For Each oJobThread As JobThread In New Collections.ArrayList(m_oJobThreads)
                 If oJobThread.oJob.Id = oJob.Id Then
                     oJobThread.DatenAendern(oJob)
                     bGefunden = True
