@@ -50,7 +50,7 @@ Public Class BakBot
         Select Case command
             Case modConsts.BakBotServiceBefehl.StartBackup
                 ' Das Fenster speichert vor StartBackup und CopyNow, sendet aber kein SettingsChanged
-                EinstellungenUebernehmen()
+                m_oAnwendung.EinstellungenLaden()
                 KickDateienAusfuehren()
             Case modConsts.BakBotServiceBefehl.CopyNow
                 EinstellungenUebernehmen()
