@@ -203,7 +203,7 @@ Partial Public Class frmStart
     ''' twice for the same watcher would deliver each event twice.
     ''' </summary>
     Private Sub InitFileSystemWatcher(ByVal oFileSystemWatcher As FileSystemWatcher, ByVal sDatei As String)
-        oFileSystemWatcher.Path = m_oController.sApplikationsverzeichnis
+        oFileSystemWatcher.Path = Path.GetDirectoryName(m_oController.sTracedatei)
         oFileSystemWatcher.Filter = sDatei
         ' Size and LastWrite make appended output raise Changed. FileName covers create,
         ' delete and rename.
