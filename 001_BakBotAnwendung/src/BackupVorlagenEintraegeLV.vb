@@ -50,7 +50,7 @@ Partial Public Class BackupVorlagenEintraegeLV
 		Me.Items.Clear()
 	End Sub
 
-	Private Function EintragVonItem(ByRef lviEintrag As System.Windows.Forms.ListViewItem) As BackupVorlageEintrag
+	Private Function EintragVonItem(ByVal lviEintrag As System.Windows.Forms.ListViewItem) As BackupVorlageEintrag
 		Return CType(lviEintrag.Tag, BackupVorlageEintrag)
 	End Function
 
