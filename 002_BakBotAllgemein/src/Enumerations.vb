@@ -39,7 +39,7 @@ Public Enum AusfuehrungsTyp As Integer
     Woechentlich = 1
     Monatlich = 2
     Intervall = 3
-    ZeitPlan = Intervall    ' nächster Lauf hängt vom Startzeitpunkt ab
+    ZeitPlan = 4    ' kein Typ, den das Fenster setzt: Intervall-Jobs zeigen ihren nächsten Lauf
 End Enum
 Public Enum SicherungsTyp As Integer
     Vollstaendig = 0

@@ -1,0 +1,21 @@
+Imports BakBot.Anwendung
+
+''' <summary>
+''' Fehler, die beim Durchgehen der Fensteraufgaben auffielen (W3/W6 Jobliste).
+''' </summary>
+Public Class WindowAuditTests
+
+    <Fact>
+    Public Sub JoblisteZeigtNaechstenIntervallLauf()
+        Dim oJob As New Job("Intervall")
+        oJob.oAusfuehrung.bZyklisch = True
+        oJob.oAusfuehrung.AusfuehrungsArt = AusfuehrungsTyp.Intervall
+        oJob.oAusfuehrung.dtAusfuehrungsStart = Now.AddDays(-1)
+        Dim oJobs As New Jobs
+        oJobs.Add(oJob)
+        Dim oLV As New JobsListView
+        oLV.Init()
+        oLV.Anzeigen(oJobs)
+        Assert.EndsWith(oJob.NaechsteAusfuehrungErmitteln.ToString(" HH:mm"), oLV.Items(0).SubItems(1).Text)
+    End Sub
+End Class
