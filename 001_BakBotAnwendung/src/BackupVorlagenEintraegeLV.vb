@@ -166,10 +166,7 @@ Partial Public Class BackupVorlagenEintraegeLV
 		If m.Msg = WM_PAINT Then
 			If Me.View = View.Details And Me.Columns.Count > 0 Then
 				If Not m_bLabelEdit Then
-					' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
-					Dim iRest As Integer = ClientSize.Width
-					For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
-					If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
+					GuiTool.LetzteSpalteFuellen(Me, m_iRestBreite)
 				End If
 			End If
 		End If

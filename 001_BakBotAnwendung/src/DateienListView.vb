@@ -262,10 +262,7 @@ Public Class DateienListView
             If Not bLabelEdit Then
                 ' A width of -2 sizes the column to its header, and for the last column it takes
                 ' the remaining width of the list.
-                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
-                Dim iRest As Integer = ClientSize.Width
-                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
-                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns(Me.Columns.Count - 1).Width = -2
+                GuiTool.LetzteSpalteFuellen(Me, m_iRestBreite)
             End If
         End If
     End Sub

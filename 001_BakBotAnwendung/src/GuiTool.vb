@@ -33,4 +33,15 @@ Public Class GuiTool
 
     End Function
 
+    '##############################################################################
+    ''' <summary>
+    ''' Setzt die letzte Spalte auf -2 (füllt die Restbreite), aber nur wenn sich die von den Spalten
+    ''' freigelassene Breite geändert hat: unter Mono löst jedes -2 ein neues Zeichnen aus.
+    ''' </summary>
+    Public Shared Sub LetzteSpalteFuellen(ByVal oListView As ListView, ByRef iRestBreite As Integer)
+        Dim iRest As Integer = oListView.ClientSize.Width
+        For Each oSpalte As ColumnHeader In oListView.Columns : iRest -= oSpalte.Width : Next
+        If iRest <> iRestBreite Then iRestBreite = iRest : oListView.Columns(oListView.Columns.Count - 1).Width = -2
+    End Sub
+
 End Class

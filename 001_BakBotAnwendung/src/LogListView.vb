@@ -122,10 +122,7 @@ Public Class LogListView
             If (View = View.Details And Columns.Count > 0) Then
                 ' Width -2 fills the remaining width; with bMitDatum False this is the only
                 ' column.
-                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
-                Dim iRest As Integer = ClientSize.Width
-                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
-                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Columns(Columns.Count - 1).Width = -2
+                GuiTool.LetzteSpalteFuellen(Me, m_iRestBreite)
             End If
         End If
         MyBase.WndProc(m)

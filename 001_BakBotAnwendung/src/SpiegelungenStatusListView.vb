@@ -128,10 +128,7 @@ Public Class SpiegelungenStatusListView
         ' no label-edit check.
         If m.Msg = 15 Then
             If Me.View = View.Details And Me.Columns.Count > 0 Then
-                ' Only when the width left free by the columns changed: under Mono each -2 repaints the list.
-                Dim iRest As Integer = ClientSize.Width
-                For Each oSpalte As ColumnHeader In Columns : iRest -= oSpalte.Width : Next
-                If iRest <> m_iRestBreite Then m_iRestBreite = iRest : Me.Columns.Item(Columns.Count - 1).Width = -2
+                GuiTool.LetzteSpalteFuellen(Me, m_iRestBreite)
             End If
         End If
         MyBase.WndProc(m)
