@@ -85,18 +85,13 @@ Public Class BakBot
     Private Sub EinstellungenUebernehmen()
         m_oAnwendung.EinstellungenLaden()
         ' Über eine Kopie der Liste, da Threads sich selbst entfernen; Threads gelöschter Jobs enden
-        For Each oJobThread As JobThread In New Collections.ArrayList(m_oJobThreads)
-            If Not m_oAnwendung.oJobs.Cast(Of Job).Any(Function(o) o.Id = oJobThread.oJob.Id) Then oJobThread.Beenden()
+        Dim oThreads As New Collections.ArrayList(m_oJobThreads)
+        For Each oJobThread As JobThread In oThreads
+            Dim oJob As Job = m_oAnwendung.oJobs.Cast(Of Job).FirstOrDefault(Function(o) o.Id = oJobThread.oJob.Id)
+            If oJob Is Nothing Then oJobThread.Beenden() Else oJobThread.DatenAendern(oJob)
         Next
         For Each oJob As Job In m_oAnwendung.oJobs
-            Dim bGefunden As Boolean = False
-            For Each oJobThread As JobThread In New Collections.ArrayList(m_oJobThreads)
-                If oJobThread.oJob.Id = oJob.Id Then
-                    oJobThread.DatenAendern(oJob)
-                    bGefunden = True
-                End If
-            Next
-            If Not bGefunden AndAlso oJob.bAusfuehrbar Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
+            If oJob.bAusfuehrbar AndAlso Not oThreads.Cast(Of JobThread).Any(Function(o) o.oJob.Id = oJob.Id) Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
         Next
         m_oSpiegelungThread.Beenden()
         SpiegelungStarten()
