@@ -128,6 +128,10 @@ Public Class AnwendungTests
             Else
                 Registry.SetValue(sPfad, "TrialStart", oVorher)
             End If
+            ' Mono schreibt die Registry erst nach einigen Sekunden; der Dienst eines späteren Tests liest die Datei
+            Using oSchluessel As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\BakBot")
+                oSchluessel.Flush()
+            End Using
         End Try
     End Sub
 
