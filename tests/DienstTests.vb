@@ -87,6 +87,13 @@ Public Class DienstTests
         m_oAnwendung.oConfig.nStatusServerPort = CType(oFrei.LocalEndpoint, IPEndPoint).Port
         oFrei.Stop()
         m_oAnwendung.oConfig.bStatusServerStarten = True
+        Dim sSpiegelQuelle As String = Path.Combine(m_sTemp, "SpiegelQuelle"), sSpiegelZiel As String = Path.Combine(m_sTemp, "SpiegelZiel")
+        Directory.CreateDirectory(sSpiegelQuelle) : Directory.CreateDirectory(sSpiegelZiel)
+        File.WriteAllText(Path.Combine(sSpiegelQuelle, "erste.txt"), "1")
+        Dim oSpiegelung As New Spiegelung With {.sQuellverzeichnis = sSpiegelQuelle}
+        oSpiegelung.SpiegelOrdnerHinzufuegen(sSpiegelZiel)
+        m_oAnwendung.oSpiegelungen.Add(oSpiegelung)
+        m_oAnwendung.oSpiegelungen.bZyklisch = True : m_oAnwendung.oSpiegelungen.nIntervall = 60
         m_oAnwendung.EinstellungenSpeichern()
         Dim sLog As String = m_oAnwendung.oController.sTracedatei
         Dim sJobEnde As String = String.Format("Job '{0}': {1}", oJob.sName, modAllgemein.ResString("LogJobEnded"))
@@ -114,6 +121,12 @@ Public Class DienstTests
         Assert.Single(Directory.GetFiles(sArchiv, "*.zip"))
         Assert.Empty(Directory.GetFiles(m_sDaten, "*.kick"))
 
+        ' Zyklische Spiegelung beim Start, dann "jetzt spiegeln" für eine neue Datei: ein Durchgang
+        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "erste.txt")))
+        File.WriteAllText(Path.Combine(sSpiegelQuelle, "neu.txt"), "2")
+        m_oDienst.ExecuteCommand(modConsts.BakBotServiceBefehl.CopyNow)
+        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "neu.txt")))
+
         Using oClient As New TcpClient("127.0.0.1", m_oAnwendung.oConfig.nStatusServerPort)
             Dim oStrom As NetworkStream = oClient.GetStream()
             Dim oAnfrage As Byte() = Text.Encoding.ASCII.GetBytes("GET / HTTP/1.1" & vbCrLf & vbCrLf)
@@ -134,6 +147,9 @@ Public Class DienstTests
         Assert.Equal(ServiceControllerStatus.Stopped, m_oDienst.Status)
         ' Nur ein OnStop ohne Ausnahme lässt den Dienst seinen Eintrag BakBot.run entfernen
         Assert.False(File.Exists(Path.Combine(m_sTemp, "scm", "BakBot.run")))
+        Dim oSpiegelStand As New SpiegelOrdnerListe
+        m_oAnwendung.oController.SpiegelungenStatusDateiLesen(oSpiegelStand)
+        Assert.Equal(String.Format(modAllgemein.ResString("MirStatusSuccess"), 1, 0), oSpiegelStand.Cast(Of SpiegelOrdner).Single(Function(o) o.sVerzeichnis = sSpiegelZiel).sBeschreibung)
         Assert.Throws(Of InvalidOperationException)(Function() New ServiceController("NichtRegistriert").Status)
     End Sub
 
@@ -155,6 +171,8 @@ Public Class DienstTests
         sKonto = sKonto.TrimEnd()
         Assert.Equal(sBenutzer, sKonto.Substring(0, sKonto.Length - 1))
         Assert.Equal(2, nStartArt)
+        ' frmService schreibt ein lokales Konto als ".\name"
+        Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.ChangeServiceConfig(sName, 2, ".\" & sBenutzer, sPasswort), ServiceConfig.ServiceConfigStatus))
 
         Dim sFremd As String = "kein_solcher_benutzer"
         Assert.Equal(ServiceConfig.ServiceConfigStatus.BadAccount, CType(Win32Api.ChangeServiceConfig(sName, 2, sFremd, sPasswort), ServiceConfig.ServiceConfigStatus))

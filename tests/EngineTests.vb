@@ -106,6 +106,8 @@ Public Class EngineTests
             Assert.Contains("""Text""=""Wert A""", sReg)
             Assert.Contains("""Zahl""=dword:0000002a", sReg)
             Assert.Single(Directory.GetFiles(m_sArchiv, "*.log"))
+            ' Ein Vorlagen-Eintrag mit Registry-Wert als Platzhalter
+            Assert.Equal("Wert A/x", BakBotVariable.EintragAufloesen("[HKEY_CURRENT_USER\Software\BakBotTest\Unter\Text]/x"))
         Finally
             Registry.CurrentUser.DeleteSubKeyTree("Software\BakBotTest", False)
         End Try

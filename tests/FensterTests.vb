@@ -48,6 +48,9 @@ Public Class FensterTests
         Dim sOrdner As String = Path.Combine(Path.GetTempPath, "ftpauswahl")
         Directory.CreateDirectory(sOrdner)
         File.WriteAllText(Path.Combine(sOrdner, "a.txt"), "a")
+        Directory.CreateDirectory(Path.Combine(sOrdner, "pub", "docs"))
+        File.WriteAllText(Path.Combine(sOrdner, "pub", "docs", "d1.txt"), "d")
+        Dim oFTPPaket As New FTPPaket With {.oFTPServer = New FTPServer With {.sAdresse = "127.0.0.1", .nPort = nPort, .sBenutzer = "bak", .sPasswort = "geheim", .nVersuche = 1, .nPause = 0}}
         Dim oGezeigt As New List(Of String)
         Using oServer As PythonServer = If(sTyp = "frmFTPAuswahl", New PythonServer(String.Format("-m pyftpdlib -i 127.0.0.1 -p {0} -d {1} -u bak -P geheim", nPort, sOrdner), nPort), Nothing)
             Bedienen(Sub()
@@ -66,33 +69,66 @@ Public Class FensterTests
                              Case "frmInfo" : Call New frmInfo().ShowDialog()
                              Case "frmVerschluesselung" : frmVerschluesselung.Verschluesseln()
                              Case "frmFTPAuswahl"
-                                 frmFTPAuswahl.FTPServerDurchsuchen(New FTPPaket With {.oFTPServer = New FTPServer With {.sAdresse = "127.0.0.1", .nPort = nPort, .sBenutzer = "bak", .sPasswort = "geheim", .nVersuche = 1, .nPause = 0}})
+                                 frmFTPAuswahl.FTPServerDurchsuchen(oFTPPaket)
                          End Select
                      End Sub,
                      Sub(oFenster)
-                         ' Die Auswahl zeigt den Startordner auf dem Server: ".." und a.txt
-                         If TypeOf oFenster Is frmFTPAuswahl Then oGezeigt.Add(CType(Feld(oFenster, "oVerzeichnisLV"), ListView).Items.Count.ToString)
+                         ' Die Auswahl zeigt den Startordner auf dem Server ("..", a.txt, pub); eine Datei
+                         ' zwei Ordner tiefer kommt relativ zum Anmeldeordner ins Paket
+                         If TypeOf oFenster Is frmFTPAuswahl And oGezeigt.Count = 0 Then
+                             Dim oListe As ListView = CType(Feld(oFenster, "oVerzeichnisLV"), ListView)
+                             oGezeigt.Add(oListe.Items.Count.ToString)
+                             ' Außerhalb des Timers, damit eine Fehlermeldung als Fenster gezählt und geschlossen wird
+                             oFenster.BeginInvoke(New MethodInvoker(Sub()
+                                                                        For Each sUnterordner As String In {"pub", "docs"}
+                                                                            GetType(frmFTPAuswahl).GetMethod("OrdnerAnzeigen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oFenster, {sUnterordner})
+                                                                        Next
+                                                                        oListe.Items.Cast(Of ListViewItem).Single(Function(o) o.Text = "d1.txt").Selected = True
+                                                                        CType(Feld(oFenster, "btnHinzufuegen"), Button).PerformClick()
+                                                                    End Sub))
+                             Return
+                         End If
                          oGezeigt.Add(oFenster.GetType.Name)
                          oFenster.Close()
                      End Sub)
         End Using
-        Assert.Equal(If(sTyp = "frmFTPAuswahl", {"2", sTyp}, {sTyp}), oGezeigt.Distinct)
+        Assert.Equal(If(sTyp = "frmFTPAuswahl", {"3", sTyp}, {sTyp}), oGezeigt.Distinct)
+        If sTyp = "frmFTPAuswahl" Then Assert.Equal({"pub/docs/d1.txt"}, oFTPPaket.oDateien.Cast(Of BackupVorlageEintrag).Select(Function(o) o.sWert))
     End Sub
 
     ''' <summary>
     ''' Das Hauptfenster zeigt einen über den AppController angelegten Job; sein im Fenster
-    ''' geänderter Name steht nach dem Speichern in der Einstellungsdatei.
+    ''' geänderter Name steht nach dem Speichern in der Einstellungsdatei. Zwei Spiegelungen aus
+    ''' der Einstellungsdatei werden angezeigt, und der ersten wird ein Ziel hinzugefügt; ein
+    ''' nicht registrierter Dienst steht als nicht installiert in der Statusleiste.
     ''' </summary>
     <Fact>
     Public Sub HauptfensterLegtJobAnUndSpeichertIhn()
         Using New DatenSicherung
             Dim oApp As AppController = AppController.GetInstance
             Dim oStartForm As FieldInfo = GetType(AppController).GetField("m_oStartForm", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each sQuelle As String In {"/quelle1", "/quelle2"}
+                Dim oSpiegelung As New Spiegelung With {.sQuellverzeichnis = sQuelle}
+                oSpiegelung.SpiegelOrdnerHinzufuegen(sQuelle & "-ziel")
+                oApp.oAnwendung.oSpiegelungen.Add(oSpiegelung)
+            Next
+            oApp.oAnwendung.EinstellungenSpeichern()
+            oApp.oAnwendung.EinstellungenLaden()
             Dim oFenster As New frmStart
             oStartForm.SetValue(oApp, oFenster)
             Try
                 oFenster.Init(oApp)
                 oFenster.Show()
+                ' Wie AppController beim Start
+                CType(GetType(AppController).GetField("SpiegelungenListeGeaendertEvent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oApp), [Delegate]).DynamicInvoke(oApp.oAnwendung.oSpiegelungen)
+                CType(Feld(oFenster, "tabModus"), TabControl).SelectedTab = CType(Feld(oFenster, "tabPageModusSpiegel"), TabPage)
+                Feld(oFenster, "txtSpiegelOrdner").Text = "/neues-ziel"
+                CType(Feld(oFenster, "btnSpiegelOrdnerHinzufuegen"), Button).PerformClick()
+                Assert.Equal({"/quelle1-ziel", "/neues-ziel"}, CType(Feld(oFenster, "oSpiegelOrdnerListView"), ListView).Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
+                ' Ein Dienst, der sich nicht abfragen lässt, steht als nicht installiert in der Statusleiste
+                GetType(AppController).GetProperty("m_oServiceController", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(oApp, New ServiceProcess.ServiceController("NichtRegistriert"))
+                GetType(AppController).GetMethod("ServiceStatusPruefen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oApp, {Nothing})
+                Assert.Equal(String.Format(ResString("ServiceNotInstalled"), ResString("ServiceName")), CType(GetType(frmStart).GetProperty("pnlServiceStatus", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oFenster), StatusBarPanel).Text)
                 ' Ohne Application.DoEvents: die WM_PAINT-Behandlung der Listen malt unter Mono endlos neu
                 oApp.AnforderungJobAnlegen()
                 Assert.Equal(ResString("NewJobName"), Feld(oFenster, "txtJobName").Text)

@@ -87,7 +87,7 @@ Public Class SpiegelQuellenListView
         lviSpiegelung.ImageIndex = 0
 
     End Sub
-    Private Sub EintragAuswaehlen(ByRef lviSpiegelung As ListViewItem)
+    Private Sub EintragAuswaehlen(ByVal lviSpiegelung As ListViewItem)
 
         lviSpiegelung.Selected = True
         lviSpiegelung.EnsureVisible()

@@ -3,6 +3,8 @@ Public Class frmFTPAuswahl
 
     Private m_oFTPPaket As Allgemein.FTPPaket
     Private m_oBrowser As Allgemein.FTPBrowser
+    ' Der Ordner, in den die Anmeldung führt, mit "/" am Ende
+    Private m_sStartOrdner As String
 
     Public Shared Sub FTPServerDurchsuchen(ByVal oFTPPaket As Allgemein.FTPPaket)
         Dim oFrm As New frmFTPAuswahl
@@ -16,6 +18,7 @@ Public Class frmFTPAuswahl
         oVerzeichnisLV.Initialisieren()
         ' "." is the folder the login (and the server's start folder) leads to.
         OrdnerAnzeigen(".")
+        m_sStartOrdner = m_oBrowser.sAktuellerOrdner.TrimEnd("/"c) & "/"
     End Sub
 
     Private Sub OrdnerAnzeigen(ByVal sOrdner As String)
@@ -38,8 +41,11 @@ Public Class frmFTPAuswahl
         For Each lviEintrag As ListViewItem In oVerzeichnisLV.SelectedItems
             Dim sName As String = CType(lviEintrag.Tag, Allgemein.DateiInfo).sName
             If sName <> ".." Then
-                ' Full server path, e.g. /pub/daten; FTPArchivierung changes into it or fetches the file.
-                m_oFTPPaket.oDateien.DateiHinzufuegen(m_oBrowser.sAktuellerOrdner.TrimEnd("/"c) & "/" & sName)
+                ' Relative to the folder the login leads to, e.g. pub/daten: FTPArchivierung resolves
+                ' each entry from there and stores it under the same path in the package folder.
+                Dim sPfad As String = m_oBrowser.sAktuellerOrdner.TrimEnd("/"c) & "/" & sName
+                If sPfad.StartsWith(m_sStartOrdner) Then sPfad = sPfad.Substring(m_sStartOrdner.Length)
+                m_oFTPPaket.oDateien.DateiHinzufuegen(sPfad)
             End If
         Next
     End Sub

@@ -90,8 +90,8 @@ Public Class BakBotVariable
         If (VariableTyp = BakBotVariableTyp.RegistryWert) Then
             ' Variablentyp ist ein Registry-Wert
             ' Der Wert entspricht dem vollen Schlüsselpfad
-            m_sRegistrySchluessel = IO.Path.GetDirectoryName(sWert)
-            m_sRegistryWertName = IO.Path.GetFileName(sWert)
+            m_sRegistrySchluessel = sWert.Substring(0, Math.Max(sWert.LastIndexOf("\"c), 0))
+            m_sRegistryWertName = sWert.Substring(sWert.LastIndexOf("\"c) + 1)
         Else
             m_sWert = sWert
         End If

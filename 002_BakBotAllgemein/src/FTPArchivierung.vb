@@ -387,6 +387,7 @@ Public Class FTPArchivierung
         Dim sLokalerOrdner As String
         Dim sDatei As String                        ' Datei inkl. relativem Pfad
         Dim sVerzeichnis As String                  ' Pfad
+        Dim sStartOrdner As String = Me.m_oFTPClient.GetCurrentFolder()
 
         ' Jeden Datei-Eintrag archivieren oder Ausschluss-Regel durchsuchen
         For Each oEintrag In oFTPPaket.oDateien
@@ -398,8 +399,8 @@ Public Class FTPArchivierung
                     ' Eintrag enthält ein Verzeichnis --> komplett archivieren
                     Me.OrdnerUebertragen(sDatei, "", sPaketOrdner)
 
-                    ' Zurück zum Parent-Ordner wechseln
-                    Me.m_oFTPClient.ChangeToParentFolder()
+                    ' Zurück zum Ausgangsordner wechseln
+                    Me.m_oFTPClient.ChangeCurrentFolder(sStartOrdner)
                 Else
                     ' Verzeichnis- und Dateinamen ermitteln
                     sVerzeichnis = IO.Path.GetDirectoryName(sDatei)
@@ -425,11 +426,11 @@ Public Class FTPArchivierung
                     End If
 
 
-                    ' Zurück zum Parent-Ordner wechseln
+                    ' Zurück zum Ausgangsordner wechseln
                     If sVerzeichnis <> "" Then
                         ' Each entry must leave the client where it started so the next
                         ' relative entry resolves from the same folder.
-                        Me.m_oFTPClient.ChangeToParentFolder()
+                        Me.m_oFTPClient.ChangeCurrentFolder(sStartOrdner)
                     End If
                 End If
             End If

@@ -61,8 +61,8 @@ Public Class FTPBrowser
         If oFTPServer.sStartVerzeichnis.Trim <> "" Then
             m_oFTPClient.ChangeCurrentFolder(oFTPServer.sStartVerzeichnis)
             m_sAktuellerOrdner = m_oFTPClient.GetCurrentFolder
-            m_bVerbunden = True
         End If
+        m_bVerbunden = True
     End Sub
 
     '########################################################################################

@@ -35,7 +35,7 @@ Public Class StatusServerThread
             Dim bBeenden As Boolean = False
 
             Trace(String.Format(ResString("LogStatusServerStarted"), m_oController.oAnwendung.oConfig.nStatusServerPort.ToString), LogEintrag.LogEintragTyp.Info)
-            m_oServer = New TcpListener(System.Net.IPAddress.Loopback, m_oController.oAnwendung.oConfig.nStatusServerPort)
+            m_oServer = New TcpListener(System.Net.IPAddress.Any, m_oController.oAnwendung.oConfig.nStatusServerPort)
             m_oServer.Start()
 
             Do

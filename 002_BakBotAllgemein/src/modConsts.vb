@@ -9,12 +9,12 @@ Public Module modConsts
     ''' </summary>
     Public Enum BakBotServiceStatus
         Unknown = 0
-        DbError = Unknown       ' Dienst nicht abfragbar
         Started = 1
         ReadyForPause = Started
         Stopped = 2
         ReadyForStart = Stopped
         NotInstalled = 3
+        DbError = NotInstalled  ' Dienst nicht abfragbar: gilt als nicht installiert
     End Enum
 
     ''' <summary>

@@ -54,7 +54,8 @@ Public Class BakBot
                 KickDateienAusfuehren()
             Case modConsts.BakBotServiceBefehl.CopyNow
                 EinstellungenUebernehmen()
-                m_oSpiegelungThread.SpiegelungJetztDurchfuehren()
+                ' Ein zyklischer Spiegelungs-Thread spiegelt schon bei seinem Neustart: ein Durchgang
+                If Not m_oAnwendung.oSpiegelungen.bZyklisch Then m_oSpiegelungThread.SpiegelungJetztDurchfuehren()
             Case modConsts.BakBotServiceBefehl.SettingsChanged
                 EinstellungenUebernehmen()
         End Select

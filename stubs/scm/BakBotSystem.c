@@ -56,7 +56,9 @@ int ChangeServiceConfig(char *sServiceName, int ServiceStartType, char *sAccount
     if (rc != Success) return rc;
     if (ServiceStartType < 2 || ServiceStartType > 4) return SystemError;
     if (*sAccountName) {
-        if (strcmp(sAccountName, "LocalSystem") && !getpwnam(sAccountName)) return BadAccount;
+        /* a local account in the Windows form ".\name" is the local user name */
+        const char *benutzer = strncmp(sAccountName, ".\\", 2) ? sAccountName : sAccountName + 2;
+        if (strcmp(sAccountName, "LocalSystem") && !getpwnam(benutzer)) return BadAccount;
         snprintf(konto, sizeof konto, "%s", sAccountName);
     }
     Datei(p, sizeof p, sServiceName, "");
