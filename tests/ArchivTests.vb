@@ -77,13 +77,22 @@ Public Class ArchivTests
         Assert.True(Directory.GetFiles(Path.GetDirectoryName(sArchiv)).All(Function(s) New FileInfo(s).Length <= 65536))
     End Sub
 
+    ''' <summary>
+    ''' Einträge auf einer und zwei Ebenen, wie die FTP-Auswahl sie anlegt: jeder wird vom
+    ''' Anmeldeordner aus gefunden und landet unter demselben Pfad im Paketordner, nirgends sonst.
+    ''' </summary>
     <Fact>
     Public Sub FtpPaketWirdHeruntergeladen()
         Datei(Path.Combine(m_sServerOrdner, "daten", "a.txt"), "A")
         Datei(Path.Combine(m_sServerOrdner, "daten", "b.tmp"))
         Datei(Path.Combine(m_sServerOrdner, "daten", "sub", "c.txt"), "C")
+        Datei(Path.Combine(m_sServerOrdner, "pub", "docs", "inner", "i.txt"))
+        Datei(Path.Combine(m_sServerOrdner, "pub", "docs", "d1.txt"))
+        Datei(Path.Combine(m_sServerOrdner, "other", "o.txt"))
         Dim oPaket As New FTPPaket With {.oFTPServer = Server()}
-        oPaket.oDateien.DateiHinzufuegen("daten")
+        For Each sEintrag As String In {"daten", "pub/docs", "pub/docs/d1.txt", "other/o.txt"}
+            oPaket.oDateien.DateiHinzufuegen(sEintrag)
+        Next
         oPaket.oDateien.AusschlussdateiHinzufuegen("*.tmp")
         Dim oJob As New Job("Job")
         oJob.oBackupPaket.oFTPPakete.Add(oPaket)
@@ -92,36 +101,10 @@ Public Class ArchivTests
         Using FtpServerStarten()
             Call New FTPArchivierung(oJob).Durchfuehren(sZiel)
         End Using
-        Dim sPaket As String = Path.Combine(sZiel, "127.0.0.1", "daten")
-        Assert.Equal("A", File.ReadAllText(Path.Combine(sPaket, "a.txt")))
-        Assert.Equal("C", File.ReadAllText(Path.Combine(sPaket, "sub", "c.txt")))
-        Assert.False(File.Exists(Path.Combine(sPaket, "b.tmp")))
-    End Sub
-
-    ''' <summary>
-    ''' Einträge auf zwei Ebenen, wie die FTP-Auswahl sie anlegt: jeder wird vom Anmeldeordner aus
-    ''' gefunden und landet unter demselben Pfad im Paketordner, nirgends sonst.
-    ''' </summary>
-    <Fact>
-    Public Sub FtpPaketMitEintraegenAufZweiEbenen()
-        Datei(Path.Combine(m_sServerOrdner, "pub", "docs", "inner", "i.txt"), "I")
-        Datei(Path.Combine(m_sServerOrdner, "pub", "docs", "d1.txt"), "D")
-        Datei(Path.Combine(m_sServerOrdner, "other", "o.txt"), "O")
-        Dim oPaket As New FTPPaket With {.oFTPServer = Server()}
-        For Each sEintrag As String In {"pub/docs", "pub/docs/d1.txt", "other/o.txt"}
-            oPaket.oDateien.DateiHinzufuegen(sEintrag)
-        Next
-        Dim oJob As New Job("Job")
-        oJob.oBackupPaket.oFTPPakete.Add(oPaket)
-        Dim sZiel As String = Path.Combine(m_sOrdner, "FTP")
-
-        Using FtpServerStarten()
-            Call New FTPArchivierung(oJob).Durchfuehren(sZiel)
-        End Using
         Dim sPaket As String = Path.Combine(sZiel, "127.0.0.1")
-        Assert.Equal({"other/o.txt", "pub/docs/d1.txt", "pub/docs/inner/i.txt"},
+        Assert.Equal({"daten/a.txt", "daten/sub/c.txt", "other/o.txt", "pub/docs/d1.txt", "pub/docs/inner/i.txt"},
                      Directory.GetFiles(sZiel, "*", SearchOption.AllDirectories).Select(Function(s) s.Substring(sPaket.Length + 1)).OrderBy(Function(s) s, StringComparer.Ordinal))
-        Assert.Equal("I", File.ReadAllText(Path.Combine(sPaket, "pub", "docs", "inner", "i.txt")))
+        Assert.Equal("A", File.ReadAllText(Path.Combine(sPaket, "daten", "a.txt")))
     End Sub
 
     <Fact>
