@@ -82,11 +82,11 @@ Public Class DienstTests
         oJob.FormatArchiv = ArchivFormat.Zip
         oJob.sArchivPfad = sArchiv
         oJob.DateiHinzufuegen(sQuelle)
+        oJob.oAusfuehrung.bZyklisch = True
         Dim oFrei As New TcpListener(IPAddress.Loopback, 0)
         oFrei.Start()
         m_oAnwendung.oConfig.nStatusServerPort = CType(oFrei.LocalEndpoint, IPEndPoint).Port
         oFrei.Stop()
-        m_oAnwendung.oConfig.bStatusServerStarten = True
         Dim sSpiegelQuelle As String = Path.Combine(m_sTemp, "SpiegelQuelle"), sSpiegelZiel As String = Path.Combine(m_sTemp, "SpiegelZiel")
         Directory.CreateDirectory(sSpiegelQuelle) : Directory.CreateDirectory(sSpiegelZiel)
         File.WriteAllText(Path.Combine(sSpiegelQuelle, "erste.txt"), "1")
@@ -121,12 +121,11 @@ Public Class DienstTests
         Assert.Single(Directory.GetFiles(sArchiv, "*.zip"))
         Assert.Empty(Directory.GetFiles(m_sDaten, "*.kick"))
 
-        ' Zyklische Spiegelung beim Start, dann "jetzt spiegeln" für eine neue Datei: ein Durchgang
-        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "erste.txt")))
-        File.WriteAllText(Path.Combine(sSpiegelQuelle, "neu.txt"), "2")
-        m_oDienst.ExecuteCommand(modConsts.BakBotServiceBefehl.CopyNow)
-        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "neu.txt")))
-
+        ' Der Statusserver, erst jetzt eingeschaltet, startet mit SettingsChanged
+        m_oAnwendung.oConfig.bStatusServerStarten = True
+        m_oAnwendung.EinstellungenSpeichern()
+        m_oDienst.ExecuteCommand(modConsts.BakBotServiceBefehl.SettingsChanged)
+        Warten(Function() NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(o) o.Port = m_oAnwendung.oConfig.nStatusServerPort))
         Using oClient As New TcpClient("127.0.0.1", m_oAnwendung.oConfig.nStatusServerPort)
             Dim oStrom As NetworkStream = oClient.GetStream()
             Dim oAnfrage As Byte() = Text.Encoding.ASCII.GetBytes("GET / HTTP/1.1" & vbCrLf & vbCrLf)
@@ -142,9 +141,20 @@ Public Class DienstTests
             Assert.Contains(oJob.sName, sAntwort)
         End Using
 
+        ' Zyklische Spiegelung beim Start, dann "jetzt spiegeln" für eine neue Datei: ein Durchgang
+        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "erste.txt")))
+        File.WriteAllText(Path.Combine(sSpiegelQuelle, "neu.txt"), "2")
+        m_oDienst.ExecuteCommand(modConsts.BakBotServiceBefehl.CopyNow)
+        Warten(Function() File.Exists(Path.Combine(sSpiegelZiel, "neu.txt")))
+
+        ' Der Stop lässt den wartenden Job und die Spiegelung enden, danach endet der Prozess von selbst
+        Dim sPid As String = File.ReadAllLines(Path.Combine(m_sTemp, "scm", "BakBot.run"))(0).Substring(4)
+        Dim nJobEnden As Integer = AnzahlZeilen(sLog, modAllgemein.ResString("LogJobShutdown")), nSpiegelEnden As Integer = AnzahlZeilen(sLog, modAllgemein.ResString("LogMirrorShutdown"))
         m_oDienst.Stop()
         m_oDienst.WaitForStatus(ServiceControllerStatus.Stopped, New TimeSpan(0, 0, 30))
         Assert.Equal(ServiceControllerStatus.Stopped, m_oDienst.Status)
+        Warten(Function() Not Directory.Exists("/proc/" & sPid))
+        Assert.Equal({nJobEnden + 1, nSpiegelEnden + 1}, {AnzahlZeilen(sLog, modAllgemein.ResString("LogJobShutdown")), AnzahlZeilen(sLog, modAllgemein.ResString("LogMirrorShutdown"))})
         ' Nur ein OnStop ohne Ausnahme lässt den Dienst seinen Eintrag BakBot.run entfernen
         Assert.False(File.Exists(Path.Combine(m_sTemp, "scm", "BakBot.run")))
         Dim oSpiegelStand As New SpiegelOrdnerListe

@@ -124,7 +124,13 @@ Public Class FensterTests
                 CType(Feld(oFenster, "tabModus"), TabControl).SelectedTab = CType(Feld(oFenster, "tabPageModusSpiegel"), TabPage)
                 Feld(oFenster, "txtSpiegelOrdner").Text = "/neues-ziel"
                 CType(Feld(oFenster, "btnSpiegelOrdnerHinzufuegen"), Button).PerformClick()
-                Assert.Equal({"/quelle1-ziel", "/neues-ziel"}, CType(Feld(oFenster, "oSpiegelOrdnerListView"), ListView).Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
+                Dim oZiele As ListView = CType(Feld(oFenster, "oSpiegelOrdnerListView"), ListView)
+                Assert.Equal({"/quelle1-ziel", "/neues-ziel"}, oZiele.Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
+                ' Ein Ziel im geöffneten Bearbeitungsfeld wird über das Kontextmenü gelöscht; danach malt das Fenster ohne Fehler
+                oZiele.Items(1).BeginEdit()
+                GetType(SpiegelOrdnerListView).GetMethod("ContextLoeschen_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oZiele, {Nothing, EventArgs.Empty})
+                oFenster.Refresh()
+                Assert.Equal({"/quelle1-ziel"}, oZiele.Items.Cast(Of ListViewItem).Select(Function(o) o.Text))
                 ' Ein Dienst, der sich nicht abfragen lässt, steht als nicht installiert in der Statusleiste
                 GetType(AppController).GetProperty("m_oServiceController", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(oApp, New ServiceProcess.ServiceController("NichtRegistriert"))
                 GetType(AppController).GetMethod("ServiceStatusPruefen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oApp, {Nothing})

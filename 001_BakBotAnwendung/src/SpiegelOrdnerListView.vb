@@ -102,6 +102,8 @@ Public Class SpiegelOrdnerListView
             iIndex = Me.SelectedIndices.Item(0)
         End If
         Dim iItemsBetoreClear As Integer = Me.Items.Count
+        ' Ein offenes Bearbeitungsfeld schließt der Fokus vor Clear, sonst bleibt unter Mono ein fokussierter Eintrag außerhalb der Liste
+        If bLabelEdit Then Me.Focus()
         Me.Items.Clear()
 
         If Not oSpiegelung Is Nothing Then

@@ -34,10 +34,7 @@ Public Class BakBot
             If oJob.bAusfuehrbar Then m_oJobThreads.NeuenThreadErzeugen(oJob, oJob.NaechsteAusfuehrungErmitteln, False)
         Next
         SpiegelungStarten()
-        If m_oAnwendung.oConfig.bStatusServerStarten Then
-            m_oStatusServerThread = New StatusServerThread(m_oAnwendung.oController)
-            m_oStatusServerThread.Start()
-        End If
+        StatusServerStarten()
     End Sub
 
     Protected Overrides Sub OnStop()
@@ -67,6 +64,18 @@ Public Class BakBot
     End Sub
 
     ''' <summary>
+    ''' Beendet einen laufenden Statusserver und startet ihn neu, wenn er eingeschaltet ist (mit dem eingestellten Port).
+    ''' </summary>
+    Private Sub StatusServerStarten()
+        If m_oStatusServerThread IsNot Nothing Then m_oStatusServerThread.Beenden()
+        m_oStatusServerThread = Nothing
+        If m_oAnwendung.oConfig.bStatusServerStarten Then
+            m_oStatusServerThread = New StatusServerThread(m_oAnwendung.oController)
+            m_oStatusServerThread.Start()
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Führt die Jobs aus, die das Fenster per Kick-Datei ("&lt;Job-Id&gt;.kick") angefordert hat.
     ''' </summary>
     Private Sub KickDateienAusfuehren()
@@ -81,7 +90,7 @@ Public Class BakBot
 
     ''' <summary>
     ''' Liest die Einstellungen neu, gibt geänderte Jobs an ihre wartenden Threads weiter, plant
-    ''' neue Jobs ein und startet die Spiegelung mit den neuen Einstellungen.
+    ''' neue Jobs ein und startet Spiegelung und Statusserver mit den neuen Einstellungen.
     ''' </summary>
     Private Sub EinstellungenUebernehmen()
         m_oAnwendung.EinstellungenLaden()
@@ -96,6 +105,7 @@ Public Class BakBot
         Next
         m_oSpiegelungThread.Beenden()
         SpiegelungStarten()
+        StatusServerStarten()
     End Sub
 
 End Class

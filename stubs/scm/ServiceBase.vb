@@ -25,11 +25,10 @@ Public Class ServiceBase
     Protected Overridable Sub OnCustomCommand(ByVal command As Integer)
     End Sub
 
-    ' Der Dienst beendet sich selbst: OnStop, Eintrag entfernen, Prozess beenden
+    ' Der Dienst beendet sich selbst: OnStop, Eintrag entfernen; Run kehrt danach zurück
     Public Sub [Stop]()
         OnStop()
         File.Delete(m_sLaufDatei)
-        Environment.Exit(0)
     End Sub
 
     Public Shared Sub Run(ByVal service As ServiceBase)
@@ -52,12 +51,15 @@ Public Class ServiceBase
                 oSchreiber.WriteLine("ok")
                 oSchreiber.Flush()
             End Using
-            If sBefehl = "stop" Then
-                If service.CanStop Then service.Stop()
+            If sBefehl = "stop" AndAlso service.CanStop Then
+                service.Stop()
+                Exit Do
             ElseIf IsNumeric(sBefehl) Then
                 service.OnCustomCommand(CInt(sBefehl))
             End If
         Loop
+        ' Wie unter Windows endet der Prozess, wenn Main zurückgekehrt ist und die Threads des Dienstes geendet haben
+        oListener.Stop()
     End Sub
 
 End Class
