@@ -70,7 +70,8 @@ Public Class DienstTests
 
     ''' <summary>
     ''' Start, Status, Befehl und Stop wie AppController: ein Zip-Job, fällig beim Start, schreibt Archiv,
-    ''' Jobs.xml und BakBot.log; StartBackup mit Kick-Datei führt ihn erneut aus; die Statusseite antwortet.
+    ''' Jobs.xml und BakBot.log; StartBackup mit Kick-Datei führt ihn erneut aus; die Statusseite antwortet,
+    ''' sobald SettingsChanged sie einschaltet; der Stop beendet wartenden Job und Spiegelung, dann den Prozess.
     ''' </summary>
     <Fact>
     Public Sub DienstFuehrtJobsAusUndNimmtBefehleAn()

@@ -99,7 +99,8 @@ Public Class FensterTests
     ''' <summary>
     ''' Das Hauptfenster zeigt einen über den AppController angelegten Job; sein im Fenster
     ''' geänderter Name steht nach dem Speichern in der Einstellungsdatei. Zwei Spiegelungen aus
-    ''' der Einstellungsdatei werden angezeigt, und der ersten wird ein Ziel hinzugefügt; ein
+    ''' der Einstellungsdatei werden angezeigt, der ersten wird ein Ziel hinzugefügt und, während es
+    ''' bearbeitet wird, wieder gelöscht; ein
     ''' nicht registrierter Dienst steht als nicht installiert in der Statusleiste.
     ''' </summary>
     <Fact>
