@@ -42,10 +42,11 @@ public partial class Imap : IDisposable
 
 
     /// <summary>
-    /// Dispose does nothing; the native object is released only through Destroy.
+    /// Dispose releases the native object through Destroy.
     /// </summary>
     public virtual void Dispose()
     {
+        Destroy();
     }
 
 
