@@ -33,12 +33,16 @@ namespace Chilkat {
 				Module1.delete((void *)tmp);
 			}
 			}
-			// m_pfx is null if the allocation failed. No other members use it.
+			// m_pfx is null if the allocation failed. Dispose releases it.
 			m_pfx = impl;
 		}
 
 		// Dispose method
-		public virtual void Dispose() {
+		public unsafe virtual void Dispose() {
+			if (m_pfx != null) {
+				Module1.delete((void *)m_pfx);
+				m_pfx = null;
+			}
 		}
 
 		// Suppresses finalization of this object.
