@@ -53,10 +53,11 @@ public partial class Mailboxes : IDisposable
 
 
     /// <summary>
-    /// Dispose does nothing; only Destroy releases the native side.
+    /// Dispose releases the native side through Destroy.
     /// </summary>
     public virtual void Dispose()
     {
+        Destroy();
     }
 
 

@@ -51,6 +51,7 @@ public partial class MessageSet : IDisposable
 
     public virtual void Dispose()
     {
+        Destroy();
     }
 
 
