@@ -38,8 +38,13 @@ public class BlackList : IDisposable
 		m_bl = bl;
 	}
 
-	public virtual void Dispose()
+	public unsafe virtual void Dispose()
 	{
+		if (m_bl != null)
+		{
+			Module1.delete(m_bl);
+			m_bl = null;
+		}
 	}
 
 	[return: MarshalAs(UnmanagedType.U1)]

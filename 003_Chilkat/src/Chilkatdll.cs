@@ -600,10 +600,14 @@ namespace Chilkat
             m_bounce = impl;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            if (m_bounce != null) {
+                Module1.delete((void *)m_bounce);
+                m_bounce = null;
+            }
         }
 
         /// <summary>
@@ -1360,10 +1364,14 @@ namespace Chilkat
             m_conv = impl;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            if (m_conv != null) {
+                Module1.delete((void *)m_conv);
+                m_conv = null;
+            }
         }
 
         /// <summary>
@@ -1431,10 +1439,14 @@ namespace Chilkat
             m_ccs = impl;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            if (m_ccs != null) {
+                Module1.delete((void *)m_ccs);
+                m_ccs = null;
+            }
         }
 
         public unsafe bool ReadOnly
