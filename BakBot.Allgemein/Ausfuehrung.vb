@@ -90,7 +90,7 @@ Public Class Ausfuehrung
 	''' Erzeugt ein XML-Node mit allen Ausführungsdaten
 	''' </summary>
 	Public Function NachXML(ByVal oXMLDocument As System.Xml.XmlDocument) As System.Xml.XmlElement
-		Dim oScheduleTypeXMLElement, o As System.Xml.XmlElement
+		Dim oScheduleTypeXMLElement, oTageXMLElement As System.Xml.XmlElement
 		Dim i As Integer, sMonate As String
 
 		'Task zyklisch ausführen ?
@@ -107,16 +107,16 @@ Public Class Ausfuehrung
 		oScheduleTypeXMLElement.SetAttribute("Interval", nIntervall.ToString)
 
 		'Welche Tage ist gesetzt ?
-		o = oXMLDocument.CreateElement("Days")
-		oScheduleTypeXMLElement.AppendChild(o)
+		oTageXMLElement = oXMLDocument.CreateElement("Days")
+		oScheduleTypeXMLElement.AppendChild(oTageXMLElement)
 
-		TagesEintragErzeugen("Monday", oTage(Tage.Montag), oXMLDocument, o)
-		TagesEintragErzeugen("Tuesday", oTage(Tage.Dienstag), oXMLDocument, o)
-		TagesEintragErzeugen("Wednesday", oTage(Tage.Mittwoch), oXMLDocument, o)
-		TagesEintragErzeugen("Thursday", oTage(Tage.Donnerstag), oXMLDocument, o)
-		TagesEintragErzeugen("Friday", oTage(Tage.Freitag), oXMLDocument, o)
-		TagesEintragErzeugen("Saturday", oTage(Tage.Samstag), oXMLDocument, o)
-		TagesEintragErzeugen("Sunday", oTage(Tage.Sonntag), oXMLDocument, o)
+		TagesEintragErzeugen("Monday", oTage(Tage.Montag), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Tuesday", oTage(Tage.Dienstag), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Wednesday", oTage(Tage.Mittwoch), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Thursday", oTage(Tage.Donnerstag), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Friday", oTage(Tage.Freitag), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Saturday", oTage(Tage.Samstag), oXMLDocument, oTageXMLElement)
+		TagesEintragErzeugen("Sunday", oTage(Tage.Sonntag), oXMLDocument, oTageXMLElement)
 
 		'Welche Monatstage sind gesetzt ?
 		Dim oMonth As System.Xml.XmlElement

@@ -100,22 +100,22 @@ Public Class BackupVorlageEintraege
 	''' but not as file entries.
 	''' </summary>
 	Public Function EintragVorhanden(ByVal oEintrag As BackupVorlageEintrag) As Boolean
-		Dim bGroesszinsensitiv As Boolean
+		Dim bGrossKleinBeachten As Boolean
 		Dim sEintrag As String
 		If oEintrag.EintragTyp = BackupVorlageEintrag.BackupVorlageEintragTyp.Registry Then
 			' Upper-casing uses the current culture.
 			sEintrag = oEintrag.sWert.ToUpper
-			bGroesszinsensitiv = False
+			bGrossKleinBeachten = False
 		Else
 			sEintrag = oEintrag.sWert
-			bGroesszinsensitiv = True
+			bGrossKleinBeachten = True
 		End If
 
 		Dim bGefunden As Boolean = False
 		Dim Eintrag As BackupVorlageEintrag
 		For Each Eintrag In Me.InnerList
 			If Eintrag.EintragTyp = oEintrag.EintragTyp Then
-				If bGroesszinsensitiv Then
+				If bGrossKleinBeachten Then
 					If Eintrag.sWert = sEintrag Then
 						bGefunden = True
 						m_oVorhandenerEintrag = Eintrag

@@ -70,8 +70,8 @@ Public Class Controller
     End Sub
 
     Public Shared Function ExceptionInBeschreibung(ByVal Exp As System.Exception) As String
-        Dim sText, sInfo, sQuelle, sStack, sKlasse, sGrund, sExpText As String
-        Dim ExpKlasse As System.Exception
+        Dim sText, sInfo, sQuelle, sStack, sMeldung, sGrund, sExpText As String
+        Dim oInnereException As System.Exception
 
         sExpText = Exp.GetType.ToString
         If Not Exp.InnerException Is Nothing Then
@@ -82,7 +82,7 @@ Public Class Controller
                 sInfo &= " " & Exp.InnerException.InnerException.Message
             End If
         End If
-        sKlasse = Exp.Message
+        sMeldung = Exp.Message
         sQuelle = Exp.Source
         If Not Exp.TargetSite Is Nothing Then sGrund = Exp.TargetSite.Name
         Try
@@ -97,11 +97,11 @@ Public Class Controller
             'unerwarteter Fehler
         End If
 
-        ExpKlasse = Exp.InnerException
+        oInnereException = Exp.InnerException
         sText = Exp.Message
-        Do While Not ExpKlasse Is Nothing
-            sText &= ControlChars.NewLine & ExpKlasse.Message
-            ExpKlasse = ExpKlasse.InnerException
+        Do While Not oInnereException Is Nothing
+            sText &= ControlChars.NewLine & oInnereException.Message
+            oInnereException = oInnereException.InnerException
         Loop
         ' Example result: "Details:", then one line per message in the chain, a blank line, and
         ' "Exception System.IO.IOException (…) in mscorlib".
@@ -109,8 +109,8 @@ Public Class Controller
     End Function
 
     Public Shared Function ExceptionInKurzBeschreibung(ByVal Exp As System.Exception) As String
-        Dim sText, sInfo, sQuelle, sStack, sKlasse, sGrund, sExpText As String
-        Dim ExpKlasse As System.Exception
+        Dim sText, sInfo, sQuelle, sStack, sMeldung, sGrund, sExpText As String
+        Dim oInnereException As System.Exception
 
         ' BakBotException messages are already user texts, so no type or source is added.
         If TypeOf Exp Is BakBotException Then
@@ -127,7 +127,7 @@ Public Class Controller
                 sInfo &= " " & Exp.InnerException.InnerException.Message
             End If
         End If
-        sKlasse = Exp.Message
+        sMeldung = Exp.Message
         sQuelle = Exp.Source
         If Not Exp.TargetSite Is Nothing Then sGrund = Exp.TargetSite.Name
         Try
@@ -143,14 +143,14 @@ Public Class Controller
         End If
 
         ExceptionInKurzBeschreibung = "Exception " & sExpText & " in " & sQuelle & ". "
-        ExceptionInKurzBeschreibung &= sKlasse
+        ExceptionInKurzBeschreibung &= sMeldung
         If sInfo <> "" Then ExceptionInKurzBeschreibung &= " " & sInfo
 
-        ExpKlasse = Exp.InnerException
+        oInnereException = Exp.InnerException
         sText = Exp.Message
-        Do While Not ExpKlasse Is Nothing
-            sText &= " " & ExpKlasse.Message
-            ExpKlasse = ExpKlasse.InnerException
+        Do While Not oInnereException Is Nothing
+            sText &= " " & oInnereException.Message
+            oInnereException = oInnereException.InnerException
         Loop
         ' Result form: "outer inner innermost (Exception T (T1) (T2) in Source)". Messages follow
         ' the whole inner chain, but type names only the first two inner levels.
@@ -404,7 +404,7 @@ exitpoint:
         Dim oPI As XmlProcessingInstruction
         Dim oMirrorElement As XmlElement
         Dim oNewElement As XmlElement
-        Dim sTemp As String
+        Dim sStatusCode As String
 
         Try
             ' The file is rebuilt from the current mirrors each time. Entries not in oSpiegelungen
@@ -434,13 +434,13 @@ exitpoint:
                     oNewElement = oStatusXmlDocument.CreateElement("LastStatus")
                     Select Case oSpiegelOrdner.LetzterStatus
                         Case SpiegelungStatus.Erfolgreich
-                            sTemp = "0"
+                            sStatusCode = "0"
                         Case SpiegelungStatus.Fehler
-                            sTemp = "2"
+                            sStatusCode = "2"
                         Case Else
-                            sTemp = "1"
+                            sStatusCode = "1"
                     End Select
-                    oNewElement.InnerText = sTemp
+                    oNewElement.InnerText = sStatusCode
                     oMirrorElement.AppendChild(oNewElement)
                     oNewElement = oStatusXmlDocument.CreateElement("Description")
                     oNewElement.InnerText = oSpiegelOrdner.sBeschreibung

@@ -142,7 +142,7 @@ Public Class FTPArchivierung
         Dim i As Integer
         Dim nPos As Integer
         Dim sSuchListe() As String
-        Dim nLen As Integer
+        Dim nLetzterIndex As Integer
 
         ' Literals are searched left to right. Each hit consumes the name up to the end of the
         ' found text, "?" drops one character, and a trailing "*" excludes. A literal may
@@ -159,14 +159,14 @@ Public Class FTPArchivierung
             i = 0
             ' This is the upper bound, -1 for an empty pattern. The inner loop then does not
             ' run, so an empty pattern never excludes anything.
-            nLen = sSuchListe.GetUpperBound(0)
-            For i = 0 To nLen
+            nLetzterIndex = sSuchListe.GetUpperBound(0)
+            For i = 0 To nLetzterIndex
                 sSuche = sSuchListe(i)
                 If sSuche = "*" Then
                     ' Bei "*" im Suchmuster --> prüfen ob letzter
                     '                           Eintrag oder ob danach
                     '                           ein Muster folgt
-                    If (i = nLen) Then
+                    If (i = nLetzterIndex) Then
                         bAusschluss = True
                         Exit For
                     End If

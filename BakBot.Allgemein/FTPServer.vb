@@ -42,13 +42,13 @@ Public Class FTPServer
     '########################################################################################
     ' FTP-Server kopieren
     Public Function Clone() As FTPServer
-        Dim oSource As New FTPServer()
+        Dim oKopie As New FTPServer()
 
         ' All fields are strings or values, so the copy can be changed without affecting the
         ' source.
-        Me.CloneTo(oSource)
+        Me.CloneTo(oKopie)
 
-        Return oSource
+        Return oKopie
     End Function
 
     '########################################################################################

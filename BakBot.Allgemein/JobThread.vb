@@ -435,24 +435,24 @@ Public Class JobThread
             ' Archiv-Name
             m_sArchivdatei &= ".zip"
 
-            Dim bInkremenell As Boolean
-            Dim bFullSicherung As Boolean
+            Dim bNurMitArchivBit As Boolean
+            Dim bArchivBitLoeschen As Boolean
             Dim oZip As New ZipArchivierung
 
             JobGestartet()
 
             ' Einstellungen festlegen
-            bInkremenell = False
-            bFullSicherung = False
-            ' Mapping: a full backup is not incremental, and bFullSicherung follows
-            ' bArchivBitLoeschen. Inkrementell sets both to True. Any other type is
-            ' incremental with bFullSicherung False.
+            bNurMitArchivBit = False
+            bArchivBitLoeschen = False
+            ' Mapping: a full backup is not incremental, and bArchivBitLoeschen follows
+            ' the job's bArchivBitLoeschen. Inkrementell sets both to True. Any other type is
+            ' incremental with bArchivBitLoeschen False.
             If m_oJob.TypSicherung = SicherungsTyp.Vollstaendig Then
-                bFullSicherung = m_oJob.bArchivBitLoeschen
+                bArchivBitLoeschen = m_oJob.bArchivBitLoeschen
             Else
-                bInkremenell = True
+                bNurMitArchivBit = True
                 If m_oJob.TypSicherung = SicherungsTyp.Inkrementell Then
-                    bFullSicherung = True
+                    bArchivBitLoeschen = True
                 End If
             End If
 
@@ -461,8 +461,8 @@ Public Class JobThread
                 m_sArchivdatei, _
                 m_sFtpTempOrdner, _
                 m_sRegDateien, _
-                bInkremenell, _
-                bFullSicherung)
+                bNurMitArchivBit, _
+                bArchivBitLoeschen)
 
             ' Informationen festlegen
             m_iErgebnis = 0
@@ -532,10 +532,10 @@ Public Class JobThread
             Dim oProcess7ZipInfo As ProcessStartInfo
 
             Dim sCommand As String
-            Dim s7ZBatch As String
+            Dim s7ZipExe As String
 
             ' 7Z mit Startoptionen aufrufen
-            s7ZBatch = Path.Combine(m_oJob.sApplikationsverzeichnis, "7z.exe")
+            s7ZipExe = Path.Combine(m_oJob.sApplikationsverzeichnis, "7z.exe")
             sCommand = "a -t7z BB_ARCHIVE -i@BB_FILES_LISTFILE -x@BB_EXCLUDES_LISTFILE"
             sCommand &= " " & m_oJob.oOptionen7Zip.sKompressionsLevel
             If m_oJob.bMitUnterverzeichnissen = True Then
@@ -548,25 +548,25 @@ Public Class JobThread
             ' ArchivverzeichnisErzeugen must have run before this, because the placeholders
             ' resolve to the archive and list-file paths it sets.
             sCommand = ParameterEinfuegen(sCommand)
-            oProcessInfo.FileName = s7ZBatch
+            oProcessInfo.FileName = s7ZipExe
             oProcessInfo.Arguments = sCommand
             oProcessInfo.RedirectStandardOutput = False
 
-            Dim s7Z As New SevenZip
+            Dim o7Zip As New SevenZip
 
             oProcessInfo.RedirectStandardOutput = False
 
             JobGestartet()
 
             ' Pakete in Dateiliste ausgeben
-            s7Z.Initialisieren(m_oJob)
+            o7Zip.Initialisieren(m_oJob)
 
             ' Registry-Pakete packen
             If m_sRegDateien.GetLength(0) > 0 Then
                 oProcess7ZipInfo = New ProcessStartInfo
                 oProcess7ZipInfo.UseShellExecute = False
                 oProcess7ZipInfo.RedirectStandardOutput = False
-                oProcess7ZipInfo.FileName = s7ZBatch
+                oProcess7ZipInfo.FileName = s7ZipExe
                 oProcess7ZipInfo.Arguments = "a -t7z BB_ARCHIVE " & DateienListeNachString(m_sRegDateien, False)
                 oProcess7ZipInfo.Arguments &= " " & m_oJob.oOptionen7Zip.sKompressionsLevel
                 If m_oJob.sPasswort <> "" Then
@@ -588,7 +588,7 @@ Public Class JobThread
                 oProcess7ZipInfo = New ProcessStartInfo
                 oProcess7ZipInfo.UseShellExecute = False
                 oProcess7ZipInfo.RedirectStandardOutput = False
-                oProcess7ZipInfo.FileName = s7ZBatch
+                oProcess7ZipInfo.FileName = s7ZipExe
                 ' 7-Zip runs from the parent of the FTP folder with "FTP\*" and -r. The
                 ' downloaded files are thus stored under an FTP folder inside the archive.
                 Dim sOrdner As String = Path.GetFileName(m_sFtpTempOrdner)
@@ -614,7 +614,7 @@ Public Class JobThread
             ' and each drive's files end up in one archive. The list files are rewritten in
             ' place for each drive, so the arguments built above stay valid. The working
             ' directory is the drive root.
-            For Each oJobsLaufwerk As JobLaufwerk In s7Z.oJobsLaufwerk
+            For Each oJobsLaufwerk As JobLaufwerk In o7Zip.oJobsLaufwerk
                 ' Datei-Listen erzeugen
                 ListeDateiErzeugen(m_sBackupListeDatei, oJobsLaufwerk.sDateien)
                 ListeDateiErzeugen(m_sExcludeListeDatei, oJobsLaufwerk.sAusschlussDateien)
@@ -655,7 +655,7 @@ Public Class JobThread
     Private Sub BenachrichtigungDurchfuehren(Optional ByVal bMitFTP As Boolean = True)
         ' Email versenden, falls erforderlich
 
-        Dim bFTPAktiv As Boolean
+        Dim bBenachrichtigungAktiv As Boolean
         Dim bFTPVersuch As Boolean
         Dim bFTPErfolg As Boolean
         Dim bEmailVersenden As Boolean
@@ -691,13 +691,12 @@ Public Class JobThread
             End If
         End If
 
-        ' Despite its name, bFTPAktiv is True when any notification option is set.
-        bFTPAktiv = (m_oJob.bBenachrichtigungBeiErfolg _
+        bBenachrichtigungAktiv = (m_oJob.bBenachrichtigungBeiErfolg _
             Or m_oJob.bBenachrichtigungMitArchiv _
             Or m_oJob.bBenachrichtigungBeiFehler)
 
         ' Email versenden? (Einstellungen analysieren)
-        If bFTPAktiv = True Then
+        If bBenachrichtigungAktiv = True Then
             If m_oJob.bBenachrichtigungBeiErfolg = True Then
                 If m_iErgebnis = 0 Then bEmailVersenden = True
             End If
@@ -909,11 +908,11 @@ Public Class JobThread
             Dim sDateiListe() As String
             Dim sVorhanden() As String
             Dim iVorhanden As Integer
-            Dim iVidx As Integer
+            Dim nAnzahlVorhanden As Integer
             Dim iIdx As Integer
             Dim sGefunden As String
             Dim sDatei As String
-            Dim AtrOld As FileAttributes
+            Dim DateiAttribute As FileAttributes
 
             ' Anzahl ermitteln
             ReDim sVorhanden(-1)
@@ -941,21 +940,21 @@ Public Class JobThread
                 End If
             Next
 
-            iVidx = sVorhanden.GetUpperBound(0) + 1
+            nAnzahlVorhanden = sVorhanden.GetUpperBound(0) + 1
             ' The timestamp has a fixed width, so the sorted order runs oldest first, and the
             ' first (found - kept) entries are the oldest runs. Example: with 5 runs found and
             ' nAnzahlArchive 3, entries 0 and 1 are deleted.
-            If iVidx > m_oJob.nAnzahlArchive Then
+            If nAnzahlVorhanden > m_oJob.nAnzahlArchive Then
                 ' vorhandene Anzahl überschritten
-                For iIdx = 0 To (iVidx - m_oJob.nAnzahlArchive) - 1
+                For iIdx = 0 To (nAnzahlVorhanden - m_oJob.nAnzahlArchive) - 1
                     sDateiListe = Directory.GetFileSystemEntries( _
                         m_oJob.sArchivPfadAbsolut, sVorhanden(iIdx) & "*.*")
                     For Each sDatei In sDateiListe
-                        AtrOld = File.GetAttributes(sDatei)
+                        DateiAttribute = File.GetAttributes(sDatei)
                         ' The read-only flag is cleared first because File.Delete fails on
                         ' read-only files.
-                        File.SetAttributes(sDatei, AtrOld And Not FileAttributes.ReadOnly)
-                        If (AtrOld And FileAttributes.Directory) = FileAttributes.Directory Then
+                        File.SetAttributes(sDatei, DateiAttribute And Not FileAttributes.ReadOnly)
+                        If (DateiAttribute And FileAttributes.Directory) = FileAttributes.Directory Then
                             Controller.OrdnerLoeschen(sDatei)
                         Else
                             File.Delete(sDatei)
@@ -1272,22 +1271,22 @@ Public Class JobThread
             Try
                 ' Daten übertragen (prüfen, ob neue Daten vorhanden)
                 If oJob.bAusfuehrbar = True Then
-                    Dim bAEnde As Boolean = False
+                    Dim bTerminGeaendert As Boolean = False
                     ' Interval jobs are rescheduled only when the interval changes. Other jobs
                     ' are rescheduled when the next run time differs at minute precision.
                     If oJob.oAusfuehrung.AusfuehrungsArt = AusfuehrungsTyp.Intervall Then
                         If oJob.oAusfuehrung.nIntervall <> m_nIntervall Then
-                            bAEnde = True
+                            bTerminGeaendert = True
                             m_nIntervall = oJob.oAusfuehrung.nIntervall
                         End If
                     Else
-                        Dim sA As String
+                        Dim sAlterTermin As String
                         Dim sTimeFmt As String = "yyyyMMddHHmm"
-                        Dim sB As String = oJob.NaechsteAusfuehrungErmitteln.ToString(sTimeFmt)
-                        sA = AusfuehrungsDatum.ToString(sTimeFmt)
-                        bAEnde = (sA <> sB)
+                        Dim sNeuerTermin As String = oJob.NaechsteAusfuehrungErmitteln.ToString(sTimeFmt)
+                        sAlterTermin = AusfuehrungsDatum.ToString(sTimeFmt)
+                        bTerminGeaendert = (sAlterTermin <> sNeuerTermin)
                     End If
-                    If bAEnde = True Then
+                    If bTerminGeaendert = True Then
                         ' Ausführungsdatum geändert, neu ermitteln
                         AusfuehrungsDatum = oJob.NaechsteAusfuehrungErmitteln
                         ' In Job-Log als gestartet eintragen

@@ -64,7 +64,7 @@ Public Class StatusSocketThread
         Const sCRLF As String = vbCrLf
         Const nTDCounterMaximum As Integer = 7
         Dim nTDCounter As Integer
-        Dim sBackgroundColor As String
+        Dim sTextFarbe As String
 
         Dim oStream As NetworkStream = m_oClient.GetStream
 
@@ -132,12 +132,12 @@ Public Class StatusSocketThread
             For Each oBackupStatus In oBackupStatusListe
                 sBody.Append("<tr>")
                 If (oBackupStatus.Zustand = JobStatusZustand.Beendet And Not oBackupStatus.iErgebnis = 0) Or oBackupStatus.Zustand = JobStatusZustand.Fehlgeschlagen Or oBackupStatus.Zustand = JobStatusZustand.Abgebrochen Then
-                    sBackgroundColor = "#000080"
+                    sTextFarbe = "#000080"
                 Else
-                    sBackgroundColor = "#000000"
+                    sTextFarbe = "#000000"
                 End If
-                TabellenSpalte(sBody, oBackupStatus.sName, , , sBackgroundColor)
-                TabellenSpalte(sBody, oBackupStatus.sStartZeit, , , sBackgroundColor)
+                TabellenSpalte(sBody, oBackupStatus.sName, , , sTextFarbe)
+                TabellenSpalte(sBody, oBackupStatus.sStartZeit, , , sTextFarbe)
                 If oBackupStatus.Zustand = JobStatusZustand.Fehlgeschlagen Then
                     sEndeZeit = ResString("JobFailed")
                 ElseIf oBackupStatus.Zustand = JobStatusZustand.Abgebrochen Then
@@ -145,15 +145,15 @@ Public Class StatusSocketThread
                 Else
                     sEndeZeit = oBackupStatus.sEndeZeit
                 End If
-                TabellenSpalte(sBody, sEndeZeit, , , sBackgroundColor)
-                TabellenSpalte(sBody, oBackupStatus.sDauer, , , sBackgroundColor)
+                TabellenSpalte(sBody, sEndeZeit, , , sTextFarbe)
+                TabellenSpalte(sBody, oBackupStatus.sDauer, , , sTextFarbe)
                 If oBackupStatus.Zustand = JobStatusZustand.Beendet Then
                     sErgebnis = oBackupStatus.iErgebnis.ToString
                 Else
                     sErgebnis = ""
                 End If
-                TabellenSpalte(sBody, sErgebnis, , , sBackgroundColor)
-                TabellenSpalte(sBody, oBackupStatus.sBeschreibung, , , sBackgroundColor)
+                TabellenSpalte(sBody, sErgebnis, , , sTextFarbe)
+                TabellenSpalte(sBody, oBackupStatus.sBeschreibung, , , sTextFarbe)
                 sBody.Append("</tr>")
             Next
             sBody.Append("</table>")
@@ -227,21 +227,21 @@ Public Class StatusSocketThread
                 sLine = oReader.ReadLine()
                 While Not sLine = ""
                     sBody.Append("<tr>")
-                    sBackgroundColor = "#000000"
+                    sTextFarbe = "#000000"
                     sSplit = sLine.Split("|"c)
                     ' support for earlier BakBot Version
                     If sSplit.Length >= 3 Then
                         sTime = sSplit(0)
                         sText = sSplit(1)
                         If Not sSplit(2) = "0" Then
-                            sBackgroundColor = "#000080"
+                            sTextFarbe = "#000080"
                         End If
                     Else
                         sTime = ""
                         sText = sLine
                     End If
-                    TabellenSpalte(sBody, sTime, , sNameWidth, sBackgroundColor)
-                    TabellenSpalte(sBody, sText, , sDescriptionWidth, sBackgroundColor)
+                    TabellenSpalte(sBody, sTime, , sNameWidth, sTextFarbe)
+                    TabellenSpalte(sBody, sText, , sDescriptionWidth, sTextFarbe)
                     sBody.Append("</tr>")
                     sLine = oReader.ReadLine()
                 End While

@@ -425,7 +425,7 @@ Public Class ZipArchivierung
     ''' "C:\TEMP\", "*", ".TMP" leaves "" and is excluded.
     ''' </summary>
     Private Function IstDateiAusgeschlossen(ByVal sDatei As String) As Boolean
-        Dim bTest As Boolean = False
+        Dim bAusgeschlossen As Boolean = False
         Dim sRest As String
         Dim nPos As Int32
         Dim i As Int32
@@ -440,7 +440,7 @@ Public Class ZipArchivierung
             For i = 0 To j
                 sSuchString = sSuchliste(i)
                 If sSuchString = "*" Then
-                    If i = j Then bTest = True : Exit For
+                    If i = j Then bAusgeschlossen = True : Exit For
                 ElseIf sSuchString = "?" Then
                     sRest = sRest.Substring(1)
                 ElseIf sSuchString = "." Then
@@ -451,21 +451,21 @@ Public Class ZipArchivierung
                     If nPos = -1 Then Exit For
                     sRest = sRest.Substring(nPos + sSuchString.Length)
                 End If
-                If sRest = "" Then bTest = True : Exit For
+                If sRest = "" Then bAusgeschlossen = True : Exit For
             Next i
-            If bTest Then Exit For
+            If bAusgeschlossen Then Exit For
         Next sSuchliste
         ' Files without the archive bit count as excluded, so they are neither copied nor
         ' counted as skipped.
         If m_bNurMitArchivBit Then
             Try
                 Dim oFileAttribute As FileAttributes = File.GetAttributes(sDatei)
-                If (oFileAttribute And FileAttributes.Archive) <> FileAttributes.Archive Then bTest = True
+                If (oFileAttribute And FileAttributes.Archive) <> FileAttributes.Archive Then bAusgeschlossen = True
             Catch ex As Exception
                 'If extended file attributes cannot be accessed, do not skip  
             End Try
         End If
-        Return bTest
+        Return bAusgeschlossen
     End Function
     ''' <summary>
     ''' The file is still archived, only without its properties.
