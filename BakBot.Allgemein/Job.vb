@@ -492,19 +492,19 @@ Public Class Job
 
                         Select Case sTag
                             Case "MONDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(0)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Montag)
                             Case "TUESDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(1)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Dienstag)
                             Case "WEDNESDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(2)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Mittwoch)
                             Case "THURSDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(3)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Donnerstag)
                             Case "FRIDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(4)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Freitag)
                             Case "SATURDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(5)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Samstag)
                             Case "SUNDAY"
-                                oAusfuehrungsTag = oAusfuehrung.oTage(6)
+                                oAusfuehrungsTag = oAusfuehrung.oTage(Tage.Sonntag)
 
                                 '"DAILY" entspricht dem alten DAYS ALL
                             Case "DAILY"

@@ -22,7 +22,7 @@ Public Class AppController
 	Private m_oServiceStatusTimer As Threading.Timer
 	Private m_oJobAnzeigeTimer As Threading.Timer
 	Private m_oLogRefreshTimer As Threading.Timer
-	Private m_LetzterServiceStatus As Allgemein.modConsts.BakBotServiceStatus = 0
+	Private m_LetzterServiceStatus As Allgemein.modConsts.BakBotServiceStatus = Allgemein.modConsts.BakBotServiceStatus.Unknown
 	Private m_oBakBotServiceConfig As New Allgemein.ServiceConfig
 
 	Private Shared m_oInstance As AppController = Nothing
@@ -360,7 +360,7 @@ Public Class AppController
 				' This runs synchronously on the calling thread. Stop and start each wait up
 				' to 30 s, so the UI can block for up to 60 s. The handler catches its own
 				' errors and resets the cursor itself.
-				Me.ThreadHandlerServiceNeustart()
+				Me.ServiceNeuStarten()
 			Catch ex As Exception
 				Meldungen.Fehler(Allgemein.modAllgemein.ResString("ErrorServiceRestart"), ex, False, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 				Cursor.Current = Cursors.Default
@@ -370,7 +370,7 @@ Public Class AppController
 
 	End Sub
 
-	Private Sub ThreadHandlerServiceNeustart()
+	Private Sub ServiceNeuStarten()
 
 		Try
 			m_oServiceController.Stop()
@@ -404,14 +404,14 @@ Public Class AppController
 		Try
 			Dim rc As Integer = 0
 			Dim pcStartArt As Integer = 0
-			Dim vbFixedLengthString As New String(" "c, 255)
-			Dim sKonto As String = "BakBot"
+			Dim sKontoPuffer As New String(" "c, 255)
+			Dim sDienst As String = "BakBot"
 
-			rc = Allgemein.Win32Api.GetServiceConfig(sKonto, pcStartArt, vbFixedLengthString)
+			rc = Allgemein.Win32Api.GetServiceConfig(sDienst, pcStartArt, sKontoPuffer)
 
 			Select Case rc
 				Case Allgemein.ServiceConfig.ServiceConfigStatus.Success
-					oServiceConfig.sKonto = vbFixedLengthString.TrimEnd()
+					oServiceConfig.sKonto = sKontoPuffer.TrimEnd()
 					' After the trailing padding of the 255-character buffer is trimmed, the
 					' last remaining character is dropped. An empty result makes Substring
 					' throw, and the Catch turns that into SystemError.
@@ -555,7 +555,7 @@ Public Class AppController
 	End Sub
 
 	Private Sub ServiceStatusPruefen(ByVal state As Object)
-		Dim LetzterStatus As Allgemein.modConsts.BakBotServiceStatus
+		Dim NeuerStatus As Allgemein.modConsts.BakBotServiceStatus
 
 		Me.m_oServiceController.Refresh()
 
@@ -567,18 +567,18 @@ Public Class AppController
 			' DbError.
 			Select Case Me.m_oServiceController.Status
 				Case ServiceProcess.ServiceControllerStatus.Running
-					LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForPause
+					NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForPause
 				Case ServiceProcess.ServiceControllerStatus.StopPending
-					LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForPause
+					NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForPause
 				Case ServiceProcess.ServiceControllerStatus.Stopped
-					LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForStart
+					NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForStart
 				Case ServiceProcess.ServiceControllerStatus.StartPending
-					LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForStart
+					NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.ReadyForStart
 				Case Else
-					LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.NotInstalled
+					NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.NotInstalled
 			End Select
 		Catch ex As InvalidOperationException
-			LetzterStatus = Allgemein.modConsts.BakBotServiceStatus.DbError
+			NeuerStatus = Allgemein.modConsts.BakBotServiceStatus.DbError
 		End Try
 
 		' Konfiguration lesen falls vorhanden
@@ -595,9 +595,9 @@ Public Class AppController
 		End If
 
 		' The event fires only when the mapped state changes. m_LetzterServiceStatus starts at
-		' 0, so the first check raises it unless the mapped state equals 0.
-		If LetzterStatus <> Me.m_LetzterServiceStatus Then
-			Me.m_LetzterServiceStatus = LetzterStatus
+		' Unknown, so the first check raises it unless the mapped state is Unknown.
+		If NeuerStatus <> Me.m_LetzterServiceStatus Then
+			Me.m_LetzterServiceStatus = NeuerStatus
 			RaiseEvent BakBotServiceStatusGeaendert(Me.m_LetzterServiceStatus)
 		End If
 

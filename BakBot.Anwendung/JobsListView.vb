@@ -225,9 +225,9 @@ Public Class JobsListView
         If SelectedItems.Count > 0 Then
 
             'Das gewählte Element
-            Dim lviSender As ListViewItem = SelectedItems(0)
+            Dim lviEintrag As ListViewItem = SelectedItems(0)
 
-            oJob = DirectCast(lviSender.Tag, Job)
+            oJob = DirectCast(lviEintrag.Tag, Job)
 
             'Eigentliche Auswahlliste zurücksetzen
             m_bInZuruecksetzen = True
@@ -253,25 +253,25 @@ Public Class JobsListView
     '##########################################################################################
     Public Sub JobAuswaehlen(ByVal oJob As Job)
 
-        Dim lviSender As ListViewItem
-        Dim oJobListe As Job
+        Dim lviEintrag As ListViewItem
+        Dim oZeilenJob As Job
 
         m_bInAuswahl = True
         SelectedItems.Clear()
 
         ' Matches by JobId, not by reference, so a reloaded Job object still finds its row. If
         ' none matches, the selection stays empty and m_iLetzterIndex keeps its old value.
-        For Each lviSender In Items
+        For Each lviEintrag In Items
 
             'Gegenobjekt auslesen
-            oJobListe = DirectCast(lviSender.Tag, Job)
+            oZeilenJob = DirectCast(lviEintrag.Tag, Job)
 
             'Wenn dieser Eintrag gesucht wird, anwählen
-            If oJobListe.JobId = oJob.JobId Then
-                m_iLetzterIndex = lviSender.Index
-                lviSender.Focused = True
-                lviSender.Selected = True
-                lviSender.EnsureVisible()
+            If oZeilenJob.JobId = oJob.JobId Then
+                m_iLetzterIndex = lviEintrag.Index
+                lviEintrag.Focused = True
+                lviEintrag.Selected = True
+                lviEintrag.EnsureVisible()
                 Exit For
             End If
 
@@ -299,20 +299,20 @@ Public Class JobsListView
     '##########################################################################################
     Private Function EintragMitId(ByVal Id As Long) As ListViewItem
 
-        Dim lviSender As ListViewItem
+        Dim lviEintrag As ListViewItem
         Dim lviMatched As ListViewItem = Nothing
-        Dim oJobListe As Job
+        Dim oZeilenJob As Job
 
-        lviSender = Nothing
+        lviEintrag = Nothing
         ' Linear search by JobId; returns Nothing if no row carries the id.
-        For Each lviSender In Items
+        For Each lviEintrag In Items
 
             'Gegenobjekt auslesen
-            oJobListe = DirectCast(lviSender.Tag, Job)
+            oZeilenJob = DirectCast(lviEintrag.Tag, Job)
 
             'Wenn dieser Eintrag gesucht wird, anwählen
-            If oJobListe.JobId = Id Then
-                lviMatched = lviSender
+            If oZeilenJob.JobId = Id Then
+                lviMatched = lviEintrag
                 Exit For
             End If
 

@@ -183,7 +183,7 @@ Public Class VerschluesselungListView
 
 	End Sub
 
-	Private Sub DateienListView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+	Private Sub VerschluesselungListView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		If e.KeyCode = Keys.Delete Then
 			GewaehlteDateienEntfernen()
 		ElseIf e.KeyCode = Keys.F2 Then

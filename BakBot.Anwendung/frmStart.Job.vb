@@ -86,24 +86,24 @@ Partial Public Class frmStart
             InitialisiereAusfuehrungsZeit(dtpMonatlich, oJob.oAusfuehrung.ZeitMonatlich)
             ' Index 0 is Monday through 6 for Sunday. The save calls to UebertrageAusfuehrung use
             ' the same indices, so both lists must change together.
-            chkMontags.Checked = oJob.oAusfuehrung.oTage(0).bAusfuehren
-            chkDienstags.Checked = oJob.oAusfuehrung.oTage(1).bAusfuehren
-            chkMittwochs.Checked = oJob.oAusfuehrung.oTage(2).bAusfuehren
-            chkDonnerstags.Checked = oJob.oAusfuehrung.oTage(3).bAusfuehren
-            chkFreitags.Checked = oJob.oAusfuehrung.oTage(4).bAusfuehren
-            chkSamstags.Checked = oJob.oAusfuehrung.oTage(5).bAusfuehren
-            chkSonntags.Checked = oJob.oAusfuehrung.oTage(6).bAusfuehren
-            InitialisiereAusfuehrungsZeit(dtpMontags, oJob.oAusfuehrung.oTage(0).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpDienstags, oJob.oAusfuehrung.oTage(1).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpMittwochs, oJob.oAusfuehrung.oTage(2).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpDonnerstags, oJob.oAusfuehrung.oTage(3).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpFreitags, oJob.oAusfuehrung.oTage(4).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpSamstags, oJob.oAusfuehrung.oTage(5).AusfuehrungsZeit)
-            InitialisiereAusfuehrungsZeit(dtpSonntags, oJob.oAusfuehrung.oTage(6).AusfuehrungsZeit)
+            chkMontags.Checked = oJob.oAusfuehrung.oTage(Tage.Montag).bAusfuehren
+            chkDienstags.Checked = oJob.oAusfuehrung.oTage(Tage.Dienstag).bAusfuehren
+            chkMittwochs.Checked = oJob.oAusfuehrung.oTage(Tage.Mittwoch).bAusfuehren
+            chkDonnerstags.Checked = oJob.oAusfuehrung.oTage(Tage.Donnerstag).bAusfuehren
+            chkFreitags.Checked = oJob.oAusfuehrung.oTage(Tage.Freitag).bAusfuehren
+            chkSamstags.Checked = oJob.oAusfuehrung.oTage(Tage.Samstag).bAusfuehren
+            chkSonntags.Checked = oJob.oAusfuehrung.oTage(Tage.Sonntag).bAusfuehren
+            InitialisiereAusfuehrungsZeit(dtpMontags, oJob.oAusfuehrung.oTage(Tage.Montag).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpDienstags, oJob.oAusfuehrung.oTage(Tage.Dienstag).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpMittwochs, oJob.oAusfuehrung.oTage(Tage.Mittwoch).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpDonnerstags, oJob.oAusfuehrung.oTage(Tage.Donnerstag).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpFreitags, oJob.oAusfuehrung.oTage(Tage.Freitag).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpSamstags, oJob.oAusfuehrung.oTage(Tage.Samstag).AusfuehrungsZeit)
+            InitialisiereAusfuehrungsZeit(dtpSonntags, oJob.oAusfuehrung.oTage(Tage.Sonntag).AusfuehrungsZeit)
             Dim nLoopIndex As Int32
             ' lstAusfMonate must hold at least UBound + 1 items, or SetItemChecked throws
             ' ArgumentOutOfRangeException. The save loop relies on the same count.
-            For nLoopIndex = 0 To CInt(UBound(oJob.oAusfuehrung.oMonatsTage))
+            For nLoopIndex = 0 To UBound(oJob.oAusfuehrung.oMonatsTage)
                 lstAusfMonate.SetItemChecked(nLoopIndex, oJob.oAusfuehrung.oMonatsTage(nLoopIndex).bAusfuehren)
             Next
             AusfuehrungenVerwalten()
@@ -200,15 +200,15 @@ Partial Public Class frmStart
                 ElseIf rbnAusfIntervall.Checked Then
                     oJob.oAusfuehrung.AusfuehrungsArt = AusfuehrungsTyp.intervall
                 End If
-                UebertrageAusfuehrung(chkMontags, dtpMontags, oJob.oAusfuehrung.oTage(0))
-                UebertrageAusfuehrung(chkDienstags, dtpDienstags, oJob.oAusfuehrung.oTage(1))
-                UebertrageAusfuehrung(chkMittwochs, dtpMittwochs, oJob.oAusfuehrung.oTage(2))
-                UebertrageAusfuehrung(chkDonnerstags, dtpDonnerstags, oJob.oAusfuehrung.oTage(3))
-                UebertrageAusfuehrung(chkFreitags, dtpFreitags, oJob.oAusfuehrung.oTage(4))
-                UebertrageAusfuehrung(chkSamstags, dtpSamstags, oJob.oAusfuehrung.oTage(5))
-                UebertrageAusfuehrung(chkSonntags, dtpSonntags, oJob.oAusfuehrung.oTage(6))
+                UebertrageAusfuehrung(chkMontags, dtpMontags, oJob.oAusfuehrung.oTage(Tage.Montag))
+                UebertrageAusfuehrung(chkDienstags, dtpDienstags, oJob.oAusfuehrung.oTage(Tage.Dienstag))
+                UebertrageAusfuehrung(chkMittwochs, dtpMittwochs, oJob.oAusfuehrung.oTage(Tage.Mittwoch))
+                UebertrageAusfuehrung(chkDonnerstags, dtpDonnerstags, oJob.oAusfuehrung.oTage(Tage.Donnerstag))
+                UebertrageAusfuehrung(chkFreitags, dtpFreitags, oJob.oAusfuehrung.oTage(Tage.Freitag))
+                UebertrageAusfuehrung(chkSamstags, dtpSamstags, oJob.oAusfuehrung.oTage(Tage.Samstag))
+                UebertrageAusfuehrung(chkSonntags, dtpSonntags, oJob.oAusfuehrung.oTage(Tage.Sonntag))
                 Dim nLoopIndex As Int32
-                For nLoopIndex = 0 To CInt(UBound(oJob.oAusfuehrung.oMonatsTage))
+                For nLoopIndex = 0 To UBound(oJob.oAusfuehrung.oMonatsTage)
                     oJob.oAusfuehrung.oMonatsTage(nLoopIndex).bAusfuehren = lstAusfMonate.GetItemChecked(nLoopIndex)
                 Next
                 oSicherungsdateienLV.DateienUebertragen(oJob.oBackupPaket.sDateien)
@@ -276,16 +276,16 @@ Partial Public Class frmStart
     ''' flag is set on every call, including during loading.
     ''' </summary>
     Private Sub AusfuehrungenVerwalten()
-        Dim bExterneAusfuehrung As Boolean = chkAusfZyklisch.Checked
+        Dim bZyklisch As Boolean = chkAusfZyklisch.Checked
 
         ' Layout is suspended while many Enabled values change and is resumed once at the end.
         Me.SuspendLayout()
-        lblAusfStart.Enabled = bExterneAusfuehrung
-        dtpAusfDatum.Enabled = bExterneAusfuehrung
-        dtpAusfZeit.Enabled = bExterneAusfuehrung
-        grpAusfTyp.Enabled = bExterneAusfuehrung
-        grpAusfuehrung.Enabled = bExterneAusfuehrung
-        grpAusfMonat.Enabled = bExterneAusfuehrung
+        lblAusfStart.Enabled = bZyklisch
+        dtpAusfDatum.Enabled = bZyklisch
+        dtpAusfZeit.Enabled = bZyklisch
+        grpAusfTyp.Enabled = bZyklisch
+        grpAusfuehrung.Enabled = bZyklisch
+        grpAusfMonat.Enabled = bZyklisch
         If chkAusfZyklisch.Checked Then
             txtAusfIntervall.Enabled = False
             dtpTaeglich.Enabled = False

@@ -229,7 +229,7 @@ Partial Public Class frmStart
         m_oController = m_oAppController.oAnwendung.oController
 
         ' Reset each time Init runs.
-        Me.m_AktuellerBakBotServiceStatus = 0
+        Me.m_AktuellerBakBotServiceStatus = BakBot.Allgemein.modConsts.BakBotServiceStatus.Unknown
 
         ' ListViews initialisieren
         oJobsListView.Init()
