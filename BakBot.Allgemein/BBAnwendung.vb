@@ -77,12 +77,12 @@ Public Class BBAnwendung
         oConfig = m_oEinstellungen.oConfig
         oJobs = m_oEinstellungen.oJobs
         oSpiegelungen = m_oEinstellungen.oSpiegelungen
-        oController.MailServerInititalisieren(oConfig)
+        oController.MailServerInitialisieren(oConfig)
     End Sub
 
     Public Sub EinstellungenSpeichern()
         m_oEinstellungen.Speichern(m_sEinstellungsdatei)
-        oController.MailServerInititalisieren(oConfig)
+        oController.MailServerInitialisieren(oConfig)
     End Sub
 
     Public Function JobAnlegen(ByVal sName As String) As Job

@@ -458,7 +458,7 @@ exitpoint:
     ''' BenachrichtigungDurchfuehren uses the SMTP settings last set here and does not call this
     ''' itself.
     ''' </summary>
-    Public Sub MailServerInititalisieren(ByVal oConfig As BakBotConfig)
+    Public Sub MailServerInitialisieren(ByVal oConfig As BakBotConfig)
         oMailManager.SmtpHost = oConfig.sBenachrichtigungServer
         oMailManager.SmtpUsername = oConfig.sBenachrichtigungKonto
         oMailManager.SmtpPassword = oConfig.sBenachrichtigungPasswort
@@ -466,7 +466,7 @@ exitpoint:
     End Sub
 
     Public Sub BenachrichtigungstestDurchfuehren()
-        MailServerInititalisieren(oAnwendung.oConfig)
+        MailServerInitialisieren(oAnwendung.oConfig)
 
         Dim oEmail As New Chilkat.Email
 

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Benachrichtigungen über Controller an einen SMTP-Server (aiosmtpd) auf 127.0.0.1; die
-''' Mail-Einstellungen kommen wie in BBAnwendung aus oConfig über MailServerInititalisieren.
+''' Mail-Einstellungen kommen wie in BBAnwendung aus oConfig über MailServerInitialisieren.
 ''' </summary>
 Public Class MailTests
 
@@ -18,7 +18,7 @@ Public Class MailTests
             .nBenachrichtigungPause = 0
             .bBenachrichtigungLogfiles = True
         End With
-        oAnwendung.oController.MailServerInititalisieren(oAnwendung.oConfig)
+        oAnwendung.oController.MailServerInitialisieren(oAnwendung.oConfig)
         Return oAnwendung
     End Function
 
