@@ -172,21 +172,21 @@ Public Class DienstTests
         Dim nStartArt As Integer, sKonto As String = New String(" "c, 255), sName As String = "BakBot"
         Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.GetServiceConfig(sName, nStartArt, sKonto), ServiceConfig.ServiceConfigStatus))
         sKonto = sKonto.TrimEnd()
-        Assert.Equal("LocalSystem", sKonto.Substring(0, sKonto.Length - 1))
-        Assert.Equal(3, nStartArt)
+        Assert.Equal(Win32Api.SERVICE_LOCAL_SYSTEM, sKonto.Substring(0, sKonto.Length - 1))
+        Assert.Equal(Win32Api.SERVICE_DEMAND_START, nStartArt)
 
         Dim sBenutzer As String = Environment.UserName, sPasswort As String = "geheim"
-        Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.ChangeServiceConfig(sName, 2, sBenutzer, sPasswort), ServiceConfig.ServiceConfigStatus))
+        Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.ChangeServiceConfig(sName, Win32Api.SERVICE_AUTO_START, sBenutzer, sPasswort), ServiceConfig.ServiceConfigStatus))
         sKonto = New String(" "c, 255)
         Win32Api.GetServiceConfig(sName, nStartArt, sKonto)
         sKonto = sKonto.TrimEnd()
         Assert.Equal(sBenutzer, sKonto.Substring(0, sKonto.Length - 1))
-        Assert.Equal(2, nStartArt)
+        Assert.Equal(Win32Api.SERVICE_AUTO_START, nStartArt)
         ' frmService schreibt ein lokales Konto als ".\name"
-        Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.ChangeServiceConfig(sName, 2, ".\" & sBenutzer, sPasswort), ServiceConfig.ServiceConfigStatus))
+        Assert.Equal(ServiceConfig.ServiceConfigStatus.Success, CType(Win32Api.ChangeServiceConfig(sName, Win32Api.SERVICE_AUTO_START, ".\" & sBenutzer, sPasswort), ServiceConfig.ServiceConfigStatus))
 
         Dim sFremd As String = "kein_solcher_benutzer"
-        Assert.Equal(ServiceConfig.ServiceConfigStatus.BadAccount, CType(Win32Api.ChangeServiceConfig(sName, 2, sFremd, sPasswort), ServiceConfig.ServiceConfigStatus))
+        Assert.Equal(ServiceConfig.ServiceConfigStatus.BadAccount, CType(Win32Api.ChangeServiceConfig(sName, Win32Api.SERVICE_AUTO_START, sFremd, sPasswort), ServiceConfig.ServiceConfigStatus))
         Dim sFehlt As String = "NichtRegistriert"
         Assert.Equal(ServiceConfig.ServiceConfigStatus.SystemError, CType(Win32Api.GetServiceConfig(sFehlt, nStartArt, New String(" "c, 255)), ServiceConfig.ServiceConfigStatus))
     End Sub

@@ -1,9 +1,9 @@
 Imports BakBot.Anwendung
 
 ''' <summary>
-''' Fehler, die beim Durchgehen der Fensteraufgaben auffielen (W3/W6 Jobliste).
+''' Jobliste des Fensters.
 ''' </summary>
-Public Class WindowAuditTests
+Public Class JoblisteTests
 
     <Fact>
     Public Sub JoblisteZeigtNaechstenIntervallLauf()

@@ -1,12 +1,12 @@
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Fehler, die beim Durchgehen der Dienst-Jobs gefunden wurden.
+''' Statusseite des Dienstes.
 ''' </summary>
-Public Class ServiceAuditTests
+Public Class StatusseiteTests
 
     ''' <summary>
-    ''' Die Statusseite (S11) nennt ihre Länge in Bytes; Umlaute im Trace brauchen unter Mono (UTF-8) mehr als ein Byte.
+    ''' Die Statusseite nennt ihre Länge in Bytes; Umlaute im Trace brauchen unter Mono (UTF-8) mehr als ein Byte.
     ''' </summary>
     <Fact>
     Public Sub StatusseiteNenntLaengeInBytes()
