@@ -92,13 +92,13 @@ Public Class BackupVorlagenTreeView
     '----------------------------------------------------------------------------------------------
     Private Function EintragHolen(ByVal oNodes As TreeNodeCollection, ByVal sEintrag As String) As TreeNode
         Dim oTreeNode As TreeNode
-        Dim sTemp As String
+        Dim sEintragGross As String
 
         ' Both sides are upper-cased, so the lookup ignores case. sEintrag must not be Nothing, or
         ' ToUpper throws.
-        sTemp = sEintrag.ToUpper
+        sEintragGross = sEintrag.ToUpper
         For Each oTreeNode In oNodes
-            If oTreeNode.Text.ToUpper = sTemp Then
+            If oTreeNode.Text.ToUpper = sEintragGross Then
                 Return oTreeNode
             End If
         Next

@@ -310,10 +310,10 @@ Public Class RegistryPaketeTreeView
     ''' Compares only the direct children, ignoring case through ToUpper.
     ''' </summary>
     Private Function SchluesselVorhanden(ByVal oNodes As TreeNodeCollection, ByVal sSchluessel As String) As Boolean
-        Dim oTreeNodeSehen As TreeNode
+        Dim oTreeNode As TreeNode
         Dim sSchluesselGross As String = sSchluessel.ToUpper
-        For Each oTreeNodeSehen In oNodes
-            If oTreeNodeSehen.Text.ToUpper = sSchluesselGross Then
+        For Each oTreeNode In oNodes
+            If oTreeNode.Text.ToUpper = sSchluesselGross Then
                 Return True
             End If
         Next
