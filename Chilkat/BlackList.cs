@@ -11,14 +11,14 @@ public class BlackList : IDisposable
 	{
 		// Allocates 140 native bytes and initialises them in place with agn. If agn throws, the
 		// finally block frees the raw block so it does not leak.
-		ClsBlackList* ptr = (ClsBlackList*)Module1.@new(140u);
-		bool flag = false;
+		ClsBlackList* mem = (ClsBlackList*)Module1.@new(140u);
+		bool constructed = false;
 		ClsBlackList* bl;
 		try
 		{
-			if (ptr != null)
+			if (mem != null)
 			{
-				bl = Module1.agn(ptr);
+				bl = Module1.agn(mem);
 			}
 			else
 			{
@@ -26,13 +26,13 @@ public class BlackList : IDisposable
 				// null straight to the native calls.
 				bl = null;
 			}
-			flag = true;
+			constructed = true;
 		}
 		finally
 		{
-			if (!flag)
+			if (!constructed)
 			{
-				Module1.delete(ptr);
+				Module1.delete(mem);
 			}
 		}
 		m_bl = bl;
@@ -50,14 +50,14 @@ public class BlackList : IDisposable
 	[return: MarshalAs(UnmanagedType.U1)]
 	public unsafe bool IsEmailBlackListed(Email email)
 	{
-		ClsEmail* implementation;
+		ClsEmail* emailImpl;
 		// A null email is reported as not black-listed, and no native call is made.
 		if (email == null)
 		{
 			return false;
 		}
-		implementation = (ClsEmail*)email.GetImplementation();
-		return Module1.ahe(m_bl, implementation);
+		emailImpl = (ClsEmail*)email.GetImplementation();
+		return Module1.ahe(m_bl, emailImpl);
 	}
 
 	public unsafe int Count => Module1.agw(m_bl);
@@ -102,11 +102,11 @@ public class BlackList : IDisposable
 		{
 			return false;
 		}
-		ClsEmail* implementation = (ClsEmail*)email.GetImplementation();
-		ClsStringArray* implementation2 = sa.GetImplementation();
+		ClsEmail* emailImpl = (ClsEmail*)email.GetImplementation();
+		ClsStringArray* saImpl = sa.GetImplementation();
 		// The native call is given the string array's own storage, so the domains land in sa
 		// itself.
-		return Module1.agr(m_bl, implementation, implementation2);
+		return Module1.agr(m_bl, emailImpl, saImpl);
 	}
 
 	[return: MarshalAs(UnmanagedType.U1)]
@@ -120,9 +120,9 @@ public class BlackList : IDisposable
 		{
 			return false;
 		}
-		ClsEmail* implementation = (ClsEmail*)email.GetImplementation();
-		ClsStringArray* implementation2 = sa.GetImplementation();
-		return Module1.ahh(m_bl, implementation, implementation2);
+		ClsEmail* emailImpl = (ClsEmail*)email.GetImplementation();
+		ClsStringArray* saImpl = sa.GetImplementation();
+		return Module1.ahh(m_bl, emailImpl, saImpl);
 	}
 
 	public void chf()

@@ -129,8 +129,7 @@ namespace Chilkat
 
         public unsafe System.Int32 NumHeaderFields()
         {
-            System.Int32 vtResult = Module1.aud(m_email);
-            return vtResult;
+            return Module1.aud(m_email);
         }
 
         public unsafe void RemoveAttachmentPaths()
@@ -140,32 +139,27 @@ namespace Chilkat
 
         public unsafe System.Int32 GetAttachmentSize(System.Int32 index)
         {
-            System.Int32 vtResult = Module1.auf(m_email,index);
-            return vtResult;
+            return Module1.auf(m_email,index);
         }
 
         public unsafe bool DropSingleAttachment(System.Int32 index)
         {
-            bool vtResult = Module1.aui(m_email,index);
-            return vtResult;
+            return Module1.aui(m_email,index);
         }
 
         public unsafe bool HasHtmlBody()
         {
-            bool vtResult = Module1.axg(m_email);
-            return vtResult;
+            return Module1.axg(m_email);
         }
 
         public unsafe bool HasPlainTextBody()
         {
-            bool vtResult = Module1.axh(m_email);
-            return vtResult;
+            return Module1.axh(m_email);
         }
 
         public unsafe bool IsMultipartReport()
         {
-            bool vtResult = Module1.axf(m_email);
-            return vtResult;
+            return Module1.axf(m_email);
         }
 
         public unsafe void DropAttachments()
@@ -191,16 +185,14 @@ namespace Chilkat
         public unsafe System.Int32 NumReplacePatterns
         {
             get {
-                System.Int32 value = Module1.ave(m_email);
-                return value;
+                return Module1.ave(m_email);
             }
         }
 
         public unsafe bool ReturnReceipt
         {
             get {
-                bool vtResult = Module1.avg(m_email);
-                return vtResult;
+                return Module1.avg(m_email);
             }
             set {
                 Module1.avh(m_email,value);
@@ -210,32 +202,28 @@ namespace Chilkat
         public unsafe System.Int32 Size
         {
             get {
-                System.Int32 value = Module1.avi(m_email);
-                return value;
+                return Module1.avi(m_email);
             }
         }
 
         public unsafe System.Int32 NumAlternatives
         {
             get {
-                System.Int32 value = Module1.avj(m_email);
-                return value;
+                return Module1.avj(m_email);
             }
         }
 
         public unsafe System.Int32 NumRelatedItems
         {
             get {
-                System.Int32 value = Module1.avk(m_email);
-                return value;
+                return Module1.avk(m_email);
             }
         }
 
         public unsafe bool SendEncrypted
         {
             get {
-                bool vtResult = Module1.avl(m_email);
-                return vtResult;
+                return Module1.avl(m_email);
             }
             set {
                 Module1.avm(m_email,value);
@@ -245,8 +233,7 @@ namespace Chilkat
         public unsafe bool SendSigned
         {
             get {
-                bool vtResult = Module1.avq(m_email);
-                return vtResult;
+                return Module1.avq(m_email);
             }
             set {
                 Module1.avr(m_email,value);
@@ -256,8 +243,7 @@ namespace Chilkat
         public unsafe bool OverwriteExisting
         {
             get {
-                bool vtResult = Module1.avo(m_email);
-                return vtResult;
+                return Module1.avo(m_email);
             }
             set {
                 Module1.avp(m_email,value);
@@ -267,64 +253,56 @@ namespace Chilkat
         public unsafe bool Decrypted
         {
             get {
-                bool vtResult = Module1.avt(m_email);
-                return vtResult;
+                return Module1.avt(m_email);
             }
         }
 
         public unsafe bool SignaturesValid
         {
             get {
-                bool vtResult = Module1.avu(m_email);
-                return vtResult;
+                return Module1.avu(m_email);
             }
         }
 
         public unsafe bool ReceivedSigned
         {
             get {
-                bool vtResult = Module1.avw(m_email);
-                return vtResult;
+                return Module1.avw(m_email);
             }
         }
 
         public unsafe bool ReceivedEncrypted
         {
             get {
-                bool vtResult = Module1.avx(m_email);
-                return vtResult;
+                return Module1.avx(m_email);
             }
         }
 
         public unsafe System.Int32 NumAttachments
         {
             get {
-                System.Int32 value = Module1.avy(m_email);
-                return value;
+                return Module1.avy(m_email);
             }
         }
 
         public unsafe System.Int32 NumBcc
         {
             get {
-                System.Int32 value = Module1.awh(m_email);
-                return value;
+                return Module1.awh(m_email);
             }
         }
 
         public unsafe System.Int32 NumCC
         {
             get {
-                System.Int32 value = Module1.awi(m_email);
-                return value;
+                return Module1.awi(m_email);
             }
         }
 
         public unsafe System.Int32 NumTo
         {
             get {
-                System.Int32 value = Module1.awj(m_email);
-                return value;
+                return Module1.awj(m_email);
             }
         }
 
@@ -362,22 +340,20 @@ namespace Chilkat
         /// </summary>
         public unsafe bool SetFromMimeObject(Mime mime)
         {
-            ClsMime *inst_1;
+            ClsMime *mimeImpl;
             if (mime == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsMime *)mime.GetImplementation();
+                mimeImpl = (ClsMime *)mime.GetImplementation();
             }
 
-            bool vtResult = Module1.asr(m_email,inst_1);
-            return vtResult;
+            return Module1.asr(m_email,mimeImpl);
         }
 
         public unsafe bool UnzipAttachments()
         {
-            bool vtResult = Module1.ass(m_email);
-            return vtResult;
+            return Module1.ass(m_email);
         }
 
         /// <summary>
@@ -386,16 +362,15 @@ namespace Chilkat
         /// </summary>
         public unsafe bool SetCSP(Csp csp)
         {
-            ClsCSP *inst_1;
+            ClsCSP *cspImpl;
             if (csp == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCSP *)csp.GetImplementation();
+                cspImpl = (ClsCSP *)csp.GetImplementation();
             }
 
-            bool vtResult = Module1.asw(m_email,inst_1);
-            return vtResult;
+            return Module1.asw(m_email,cspImpl);
         }
 
         public unsafe Cert GetEncryptCert()
@@ -420,37 +395,34 @@ namespace Chilkat
         /// </summary>
         public unsafe bool SetEncryptCert(Cert cert)
         {
-            ClsCert *inst_1;
+            ClsCert *certImpl;
             if (cert == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCert *)cert.GetImplementation();
+                certImpl = (ClsCert *)cert.GetImplementation();
             }
 
-            bool vtResult = Module1.asz(m_email,inst_1);
-            return vtResult;
+            return Module1.asz(m_email,certImpl);
         }
 
         public unsafe bool SetSigningCert(Cert cert)
         {
-            ClsCert *inst_1;
+            ClsCert *certImpl;
             if (cert == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCert *)cert.GetImplementation();
+                certImpl = (ClsCert *)cert.GetImplementation();
             }
 
-            bool vtResult = Module1.ata(m_email,inst_1);
-            return vtResult;
+            return Module1.ata(m_email,certImpl);
         }
 
         public unsafe System.Int32 NumAttachedMessages
         {
             get {
-                System.Int32 value = Module1.awx(m_email);
-                return value;
+                return Module1.awx(m_email);
             }
         }
 
@@ -469,11 +441,11 @@ namespace Chilkat
         /// </summary>
         public unsafe StringArray GetLinkedDomains()
         {
-            ClsStringArray *inst_1;
+            ClsStringArray *domainsImpl;
             ClsStringArray *mem = (ClsStringArray *)Module1.@new(32u);
             bool constructed = false;
             try {
-                inst_1 = (mem != null) ? Module1.asm(mem) : null;
+                domainsImpl = (mem != null) ? Module1.asm(mem) : null;
                 constructed = true;
             }
             finally {
@@ -481,10 +453,10 @@ namespace Chilkat
                     Module1.delete((void *)mem);
                 }
             }
-            // If the allocation returned null, inst_1 is null and that null is still passed to the
+            // If the allocation returned null, domainsImpl is null and that null is still passed to the
             // native call and then wrapped in the returned StringArray.
-            Module1.axd(m_email,inst_1);
-            return new StringArray((void *)inst_1);
+            Module1.axd(m_email,domainsImpl);
+            return new StringArray((void *)domainsImpl);
         }
 
         public unsafe void UnSpamify()
@@ -616,18 +588,17 @@ namespace Chilkat
         /// </summary>
         public unsafe bool ExamineEmail(Email email)
         {
-            ClsEmail *inst_1;
+            ClsEmail *emailImpl;
             if (email == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsEmail *)email.GetImplementation();
+                emailImpl = (ClsEmail *)email.GetImplementation();
             }
 
-            if (inst_1 == null)
+            if (emailImpl == null)
                 return false;
-            bool vtResult = Module1.ahq(m_bounce,inst_1);
-            return vtResult;
+            return Module1.ahq(m_bounce,emailImpl);
         }
 
         /// <summary>
@@ -637,8 +608,7 @@ namespace Chilkat
         public unsafe System.Int32 BounceType
         {
             get {
-                System.Int32 value = Module1.ahs(m_bounce);
-                return value;
+                return Module1.ahs(m_bounce);
             }
         }
 
@@ -681,8 +651,7 @@ namespace Chilkat
         public unsafe System.Int32 Level
         {
             get {
-                System.Int32 value = Module1.ahx(m_cache);
-                return value;
+                return Module1.ahx(m_cache);
             }
             set {
                 Module1.ahw(m_cache,value);
@@ -692,16 +661,14 @@ namespace Chilkat
         public unsafe System.Int32 NumRoots
         {
             get {
-                System.Int32 value = Module1.ahy(m_cache);
-                return value;
+                return Module1.ahy(m_cache);
             }
         }
 
         public unsafe bool LastHitExpired
         {
             get {
-                bool vtResult = Module1.aiq(m_cache);
-                return vtResult;
+                return Module1.aiq(m_cache);
             }
         }
 
@@ -769,32 +736,27 @@ namespace Chilkat
         /// </summary>
         public unsafe bool PreviousSibling2()
         {
-            bool vtResult = Module1.bxs(m_xml);
-            return vtResult;
+            return Module1.bxs(m_xml);
         }
 
         public unsafe bool NextSibling2()
         {
-            bool vtResult = Module1.bxt(m_xml);
-            return vtResult;
+            return Module1.bxt(m_xml);
         }
 
         public unsafe bool LastChild2()
         {
-            bool vtResult = Module1.byc(m_xml);
-            return vtResult;
+            return Module1.byc(m_xml);
         }
 
         public unsafe bool FirstChild2()
         {
-            bool vtResult = Module1.byd(m_xml);
-            return vtResult;
+            return Module1.byd(m_xml);
         }
 
         public unsafe bool GetParent2()
         {
-            bool vtResult = Module1.byh(m_xml);
-            return vtResult;
+            return Module1.byh(m_xml);
         }
 
         /// <summary>
@@ -873,8 +835,7 @@ namespace Chilkat
 
         public unsafe bool GetChild2(System.Int32 index)
         {
-            bool vtResult = Module1.byk(m_xml,index);
-            return vtResult;
+            return Module1.byk(m_xml,index);
         }
 
         /// <summary>
@@ -883,82 +844,73 @@ namespace Chilkat
         /// </summary>
         public unsafe bool AddChildTree(Xml tree)
         {
-            ClsXml *inst_1;
+            ClsXml *treeImpl;
             if (tree == null) {
-                inst_1 = null;
+                treeImpl = null;
             }
             else {
                 // Reads the other wrapper's private field directly instead of calling
                 // GetImplementation. This is possible because both objects are of the same class.
-                inst_1 = tree.m_xml;
+                treeImpl = tree.m_xml;
             }
 
-            bool vtResult = Module1.byl(m_xml,inst_1);
-            return vtResult;
+            return Module1.byl(m_xml,treeImpl);
         }
 
         public unsafe bool SwapTree(Xml tree)
         {
-            ClsXml *inst_1;
+            ClsXml *treeImpl;
             if (tree == null) {
-                inst_1 = null;
+                treeImpl = null;
             }
             else {
-                inst_1 = tree.m_xml;
+                treeImpl = tree.m_xml;
             }
 
-            bool vtResult = Module1.bym(m_xml,inst_1);
-            return vtResult;
+            return Module1.bym(m_xml,treeImpl);
         }
 
         public unsafe bool SwapNode(Xml node)
         {
-            ClsXml *inst_1;
+            ClsXml *nodeImpl;
             if (node == null) {
-                inst_1 = null;
+                nodeImpl = null;
             }
             else {
-                inst_1 = node.m_xml;
+                nodeImpl = node.m_xml;
             }
 
-            bool vtResult = Module1.byn(m_xml,inst_1);
-            return vtResult;
+            return Module1.byn(m_xml,nodeImpl);
         }
 
         public unsafe System.Int32 GetAttributeValueInt(System.Int32 index)
         {
-            System.Int32 vtResult = Module1.bxw(m_xml,index);
-            return vtResult;
+            return Module1.bxw(m_xml,index);
         }
 
         public unsafe bool RemoveAllAttributes()
         {
-            bool vtResult = Module1.byp(m_xml);
-            return vtResult;
+            return Module1.byp(m_xml);
         }
 
         public unsafe bool ZipContent()
         {
-            bool vtResult = Module1.bxo(m_xml);
-            return vtResult;
+            return Module1.bxo(m_xml);
         }
 
         public unsafe bool UnzipContent()
         {
-            bool vtResult = Module1.bxq(m_xml);
-            return vtResult;
+            return Module1.bxq(m_xml);
         }
 
         public unsafe bool ZipTree()
         {
-            bool vtResult = Module1.bxn(m_xml);
-            return vtResult;
+            return Module1.bxn(m_xml);
         }
 
         public unsafe bool UnzipTree()
         {
-            bool vtResult = Module1.bxp(m_xml);
-            return vtResult;
+            return Module1.bxp(m_xml);
         }
 
         public unsafe void RemoveFromTree()
@@ -987,9 +939,9 @@ namespace Chilkat
         public unsafe void Copy(Xml node)
         {
             if (node != null) {
-            ClsXml *inst_1 = node.m_xml;
-            if (inst_1 != null) {
-            Module1.bxm(m_xml,inst_1);
+            ClsXml *nodeImpl = node.m_xml;
+            if (nodeImpl != null) {
+            Module1.bxm(m_xml,nodeImpl);
             }
             }
         }
@@ -1012,16 +964,14 @@ namespace Chilkat
         public unsafe System.Int32 TreeId
         {
             get {
-                System.Int32 value = Module1.bxx(m_xml);
-                return value;
+                return Module1.bxx(m_xml);
             }
         }
 
         public unsafe bool Cdata
         {
             get {
-                bool vtResult = Module1.byq(m_xml);
-                return vtResult;
+                return Module1.byq(m_xml);
             }
             set {
                 Module1.byr(m_xml,value);
@@ -1031,16 +981,14 @@ namespace Chilkat
         public unsafe System.Int32 NumChildren
         {
             get {
-                System.Int32 value = Module1.byt(m_xml);
-                return value;
+                return Module1.byt(m_xml);
             }
         }
 
         public unsafe System.Int32 ContentInt
         {
             get {
-                System.Int32 value = Module1.bxv(m_xml);
-                return value;
+                return Module1.bxv(m_xml);
             }
             set {
                 Module1.byu(m_xml,value);
@@ -1050,16 +998,14 @@ namespace Chilkat
         public unsafe System.Int32 NumAttributes
         {
             get {
-                System.Int32 value = Module1.byv(m_xml);
-                return value;
+                return Module1.byv(m_xml);
             }
         }
 
         public unsafe bool Standalone
         {
             get {
-                bool vtResult = Module1.byw(m_xml);
-                return vtResult;
+                return Module1.byw(m_xml);
             }
         }
 
@@ -1118,79 +1064,69 @@ namespace Chilkat
 
         public unsafe bool HasPrivateKey()
         {
-            bool vtResult = Module1.ajk(m_cert);
-            return vtResult;
+            return Module1.ajk(m_cert);
         }
 
         public unsafe bool ForTimeStamping
         {
             get {
-                bool vtResult = Module1.ajb(m_cert);
-                return vtResult;
+                return Module1.ajb(m_cert);
             }
         }
 
         public unsafe bool ForCodeSigning
         {
             get {
-                bool vtResult = Module1.ajc(m_cert);
-                return vtResult;
+                return Module1.ajc(m_cert);
             }
         }
 
         public unsafe bool ForClientAuthentication
         {
             get {
-                bool vtResult = Module1.ajd(m_cert);
-                return vtResult;
+                return Module1.ajd(m_cert);
             }
         }
 
         public unsafe bool ForServerAuthentication
         {
             get {
-                bool vtResult = Module1.aje(m_cert);
-                return vtResult;
+                return Module1.aje(m_cert);
             }
         }
 
         public unsafe bool ForSecureEmail
         {
             get {
-                bool vtResult = Module1.ajf(m_cert);
-                return vtResult;
+                return Module1.ajf(m_cert);
             }
         }
 
         public unsafe bool Revoked
         {
             get {
-                bool vtResult = Module1.aji(m_cert);
-                return vtResult;
+                return Module1.aji(m_cert);
             }
         }
 
         public unsafe bool Expired
         {
             get {
-                bool vtResult = Module1.ajj(m_cert);
-                return vtResult;
+                return Module1.ajj(m_cert);
             }
         }
 
         public unsafe bool SignatureVerified
         {
             get {
-                bool vtResult = Module1.ajg(m_cert);
-                return vtResult;
+                return Module1.ajg(m_cert);
             }
         }
 
         public unsafe bool TrustedRoot
         {
             get {
-                bool vtResult = Module1.ajh(m_cert);
-                return vtResult;
+                return Module1.ajh(m_cert);
             }
         }
 
@@ -1270,45 +1206,41 @@ namespace Chilkat
         /// </summary>
         public unsafe bool RemoveCertificate(Cert cert)
         {
-            ClsCert *inst_1;
+            ClsCert *certImpl;
             if (cert == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCert *)cert.GetImplementation();
+                certImpl = (ClsCert *)cert.GetImplementation();
             }
 
-            bool vtResult = Module1.akn(m_cs,inst_1);
-            return vtResult;
+            return Module1.akn(m_cs,certImpl);
         }
 
         public unsafe bool AddCertificate(Cert cert)
         {
-            ClsCert *inst_1;
+            ClsCert *certImpl;
             if (cert == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCert *)cert.GetImplementation();
+                certImpl = (ClsCert *)cert.GetImplementation();
             }
 
-            bool vtResult = Module1.ako(m_cs,inst_1);
-            return vtResult;
+            return Module1.ako(m_cs,certImpl);
         }
 
         public unsafe System.Int32 NumEmailCerts
         {
             get {
-                System.Int32 value = Module1.akm(m_cs);
-                return value;
+                return Module1.akm(m_cs);
             }
         }
 
         public unsafe System.Int32 NumCertificates
         {
             get {
-                System.Int32 value = Module1.akp(m_cs);
-                return value;
+                return Module1.akp(m_cs);
             }
         }
 
@@ -1386,8 +1318,7 @@ namespace Chilkat
         public unsafe bool SaveLast
         {
             get {
-                bool vtResult = Module1.ala(m_conv);
-                return vtResult;
+                return Module1.ala(m_conv);
             }
             set {
                 Module1.akz(m_conv,value);
@@ -1400,8 +1331,7 @@ namespace Chilkat
         public unsafe System.Int32 ErrorAction
         {
             get {
-                System.Int32 value = Module1.ale(m_conv);
-                return value;
+                return Module1.ale(m_conv);
             }
             set {
                 Module1.alf(m_conv,value);
@@ -1452,8 +1382,7 @@ namespace Chilkat
         public unsafe bool ReadOnly
         {
             get {
-                bool vtResult = Module1.amk(m_ccs);
-                return vtResult;
+                return Module1.amk(m_ccs);
             }
             set {
                 Module1.aml(m_ccs,value);
@@ -1467,32 +1396,27 @@ namespace Chilkat
         /// </summary>
         public unsafe CertStore CreateMemoryStore()
         {
-            CertStore vtResult = new CertStore((void *)Module1.amn(m_ccs));
-            return vtResult;
+            return new CertStore(Module1.amn(m_ccs));
         }
 
         public unsafe CertStore OpenChilkatStore()
         {
-            CertStore vtResult = new CertStore((void *)Module1.amo(m_ccs));
-            return vtResult;
+            return new CertStore(Module1.amo(m_ccs));
         }
 
         public unsafe CertStore OpenOutlookStore()
         {
-            CertStore vtResult = new CertStore((void *)Module1.amp(m_ccs));
-            return vtResult;
+            return new CertStore(Module1.amp(m_ccs));
         }
 
         public unsafe CertStore OpenLocalSystemStore()
         {
-            CertStore vtResult = new CertStore((void *)Module1.amq(m_ccs));
-            return vtResult;
+            return new CertStore(Module1.amq(m_ccs));
         }
 
         public unsafe CertStore OpenCurrentUserStore()
         {
-            CertStore vtResult = new CertStore((void *)Module1.amr(m_ccs));
-            return vtResult;
+            return new CertStore(Module1.amr(m_ccs));
         }
 
         public void DoNotGarbageCollect()
@@ -1545,18 +1469,17 @@ namespace Chilkat
         /// </summary>
         public unsafe bool SetCSP(Csp csp)
         {
-            ClsCSP *inst_1;
+            ClsCSP *cspImpl;
             if (csp == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCSP *)csp.GetImplementation();
+                cspImpl = (ClsCSP *)csp.GetImplementation();
             }
 
-            if (inst_1 == null)
+            if (cspImpl == null)
                 return false;
-            bool vtResult = Module1.amx(m_crypt,inst_1);
-            return vtResult;
+            return Module1.amx(m_crypt,cspImpl);
         }
 
         public unsafe void SetAlgorithmRSA()
@@ -1585,18 +1508,17 @@ namespace Chilkat
         /// </summary>
         public unsafe bool AddSearchCertStore(CertStore certStore)
         {
-            ClsCertStore *inst_1;
+            ClsCertStore *storeImpl;
             if (certStore == null) {
                 return false;
             }
             else {
-                inst_1 = (ClsCertStore *)certStore.GetImplementation();
+                storeImpl = (ClsCertStore *)certStore.GetImplementation();
             }
 
-            if (inst_1 == null)
+            if (storeImpl == null)
                 return false;
-            bool vtResult = Module1.anc(m_crypt,inst_1);
-            return vtResult;
+            return Module1.anc(m_crypt,storeImpl);
         }
 
         /// <summary>
@@ -1606,9 +1528,9 @@ namespace Chilkat
         public unsafe void SetEncryptCertificate(Cert cert)
         {
             if (cert != null) {
-            ClsCert *inst_1 = (ClsCert *)cert.GetImplementation();
-            if (inst_1 != null) {
-            Module1.ane(m_crypt,inst_1);
+            ClsCert *certImpl = (ClsCert *)cert.GetImplementation();
+            if (certImpl != null) {
+            Module1.ane(m_crypt,certImpl);
             }
             }
         }
@@ -1616,9 +1538,9 @@ namespace Chilkat
         public unsafe void SetSigningCertificate(Cert cert)
         {
             if (cert != null) {
-            ClsCert *inst_1 = (ClsCert *)cert.GetImplementation();
-            if (inst_1 != null) {
-            Module1.anf(m_crypt,inst_1);
+            ClsCert *certImpl = (ClsCert *)cert.GetImplementation();
+            if (certImpl != null) {
+            Module1.anf(m_crypt,certImpl);
             }
             }
         }
@@ -1640,8 +1562,7 @@ namespace Chilkat
         public unsafe bool UseStandardSearchCertStores
         {
             get {
-                bool vtResult = Module1.anh(m_crypt);
-                return vtResult;
+                return Module1.anh(m_crypt);
             }
             set {
                 Module1.ani(m_crypt,value);
@@ -1668,8 +1589,7 @@ namespace Chilkat
         public unsafe System.Int32 KeyLength
         {
             get {
-                System.Int32 value = Module1.ano(m_crypt);
-                return value;
+                return Module1.ano(m_crypt);
             }
             set {
                 Module1.anp(m_crypt,value);

@@ -72,7 +72,7 @@ public partial class CkMarshal
 			// A null XString gives an empty string, not null.
 			return string.Empty;
 		}
-		IntPtr ptr = new IntPtr((void*)Module1.amf(x));
+		IntPtr ptr = new IntPtr(Module1.amf(x));
 		return Marshal.PtrToStringUni(ptr);
 	}
 

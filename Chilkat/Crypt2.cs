@@ -15,8 +15,7 @@ namespace Chilkat {
 		public unsafe Crypt2 ()
 			: base()
 		{
-			ClsCrypt* impl = (ClsCrypt*) Global.Chilkat_ClsCrypt_Create();
-			m_crypt = impl;
+			m_crypt = Global.Chilkat_ClsCrypt_Create();
 		}
 		public virtual void Dispose ()
 		{
@@ -35,20 +34,18 @@ namespace Chilkat {
 			if (csp == null) {
 				return false;
 			}
-			ClsCSP* v1 = (ClsCSP*) csp.GetImplementation();
-			if (v1 == null) {
+			ClsCSP* cspImpl = (ClsCSP*) csp.GetImplementation();
+			if (cspImpl == null) {
 				return false;
 			}
-			bool retval = Global.Chilkat_ClsCrypt_SetCSP(m_crypt, v1);
-			return retval;
+			return Global.Chilkat_ClsCrypt_SetCSP(m_crypt, cspImpl);
 		}
 		unsafe
 		public Cert GetLastCert ()
 		{
 			void *retobj = Global.Chilkat_ClsCrypt_GetLastCert(m_crypt);
 			// A null native result yields null rather than an empty Cert.
-			Cert obj = (retobj != null) ? new Cert(retobj) : null;
-			return obj;
+			return (retobj != null) ? new Cert(retobj) : null;
 		}
 		/// <summary>
 		/// A null cert or null handle silently does nothing; no result reports whether the cert was
@@ -58,9 +55,9 @@ namespace Chilkat {
 		public void SetEncryptCert (Cert cert)
 		{
 			if (cert != null) {
-				ClsCert* v1 = (ClsCert*) cert.GetImplementation();
-				if (v1 != null) {
-					Global.Chilkat_ClsCrypt_SetEncryptCert(m_crypt, v1);
+				ClsCert* certImpl = (ClsCert*) cert.GetImplementation();
+				if (certImpl != null) {
+					Global.Chilkat_ClsCrypt_SetEncryptCert(m_crypt, certImpl);
 				}
 			}
 		}
@@ -68,9 +65,9 @@ namespace Chilkat {
 		public void SetSigningCert (Cert cert)
 		{
 			if (cert != null) {
-				ClsCert* v1 = (ClsCert*) cert.GetImplementation();
-				if (v1 != null) {
-					Global.Chilkat_ClsCrypt_SetSigningCert(m_crypt, v1);
+				ClsCert* certImpl = (ClsCert*) cert.GetImplementation();
+				if (certImpl != null) {
+					Global.Chilkat_ClsCrypt_SetSigningCert(m_crypt, certImpl);
 				}
 			}
 		}
@@ -78,17 +75,16 @@ namespace Chilkat {
 		public void SetVerifyCert (Cert cert)
 		{
 			if (cert != null) {
-				ClsCert* v1 = (ClsCert*) cert.GetImplementation();
-				if (v1 != null) {
-					Global.Chilkat_ClsCrypt_SetVerifyCert(m_crypt, v1);
+				ClsCert* certImpl = (ClsCert*) cert.GetImplementation();
+				if (certImpl != null) {
+					Global.Chilkat_ClsCrypt_SetVerifyCert(m_crypt, certImpl);
 				}
 			}
 		}
 		unsafe
 		public int PaddingScheme {
 			get {
-				int retval = Global.Chilkat_ClsCrypt_get_PaddingScheme(m_crypt);
-				return retval;
+				return Global.Chilkat_ClsCrypt_get_PaddingScheme(m_crypt);
 			}
 			set {
 				Global.Chilkat_ClsCrypt_put_PaddingScheme(m_crypt, value);
@@ -97,8 +93,7 @@ namespace Chilkat {
 		unsafe
 		public int KeyLength {
 			get {
-				int retval = Global.Chilkat_ClsCrypt_get_KeyLength(m_crypt);
-				return retval;
+				return Global.Chilkat_ClsCrypt_get_KeyLength(m_crypt);
 			}
 			set {
 				Global.Chilkat_ClsCrypt_put_KeyLength(m_crypt, value);

@@ -18,15 +18,13 @@ namespace Chilkat {
 			// A null argument makes the wrapper create its own bundle instead of holding null.
 			m_bundle = (ClsEmailBundle *) b;
 			if (b == null) {
-				ClsEmailBundle* impl = (ClsEmailBundle*) Global.Chilkat_ClsEmailBundle_Create();
-				m_bundle = impl;
+				m_bundle = Global.Chilkat_ClsEmailBundle_Create();
 			}
 		}
 		public unsafe EmailBundle ()
 			: base()
 		{
-			ClsEmailBundle* impl = (ClsEmailBundle*) Global.Chilkat_ClsEmailBundle_Create();
-			m_bundle = impl;
+			m_bundle = Global.Chilkat_ClsEmailBundle_Create();
 		}
 		public virtual void Dispose ()
 		{
@@ -34,17 +32,16 @@ namespace Chilkat {
 		unsafe
 		public StringArray GetUidls ()
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 == null) {
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl == null) {
 				return null;
 			}
 			// Returns null both when the handle is null and when the native call yields nothing.
-			void *retobj = Global.Chilkat_ClsEmailBundle_GetUidls(v1);
+			void *retobj = Global.Chilkat_ClsEmailBundle_GetUidls(bundleImpl);
 			if (retobj == null) {
 				return null;
 			}
-			StringArray obj = new StringArray(retobj);
-			return obj;
+			return new StringArray(retobj);
 		}
 		unsafe
 		public bool RemoveEmail (Email email)
@@ -52,90 +49,86 @@ namespace Chilkat {
 			if (email == null) {
 				return false;
 			}
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 == null) {
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl == null) {
 				return false;
 			}
 			// The email handle is not null-checked here, unlike in AddEmail.
-			ClsEmail* v2 = (ClsEmail*) email.GetImplementation();
-			bool retval = Global.Chilkat_ClsEmailBundle_RemoveEmail(v1, v2);
-			return retval;
+			ClsEmail* emailImpl = (ClsEmail*) email.GetImplementation();
+			return Global.Chilkat_ClsEmailBundle_RemoveEmail(bundleImpl, emailImpl);
 		}
 		unsafe
 		public Email GetEmail (int index)
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 == null) {
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl == null) {
 				return null;
 			}
-			void *retobj = Global.Chilkat_ClsEmailBundle_GetEmail(v1, index);
+			void *retobj = Global.Chilkat_ClsEmailBundle_GetEmail(bundleImpl, index);
 			if (retobj == null) {
 				return null;
 			}
 			// A new Email wrapper is made per call over the returned pointer.
-			Email obj = new Email(retobj);
-			return obj;
+			return new Email(retobj);
 		}
 		unsafe
 		public bool AddEmail (Email email)
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 == null) {
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl == null) {
 				return false;
 			}
 			if (email == null) {
 				return false;
 			}
-			ClsEmail* v2 = (ClsEmail*) email.GetImplementation();
-			if (v2 == null) {
+			ClsEmail* emailImpl = (ClsEmail*) email.GetImplementation();
+			if (emailImpl == null) {
 				return false;
 			}
-			bool retval = Global.Chilkat_ClsEmailBundle_AddEmail(v1, v2);
-			return retval;
+			return Global.Chilkat_ClsEmailBundle_AddEmail(bundleImpl, emailImpl);
 		}
 		unsafe
 		public int MessageCount {
 			get {
-				ClsEmailBundle* v1 = m_bundle;
-				if (v1 == null) {
+				ClsEmailBundle* bundleImpl = m_bundle;
+				if (bundleImpl == null) {
 					return 0;
 				}
 				// A null handle counts as an empty bundle and reports 0.
-				int retval = Global.Chilkat_ClsEmailBundle_get_MessageCount(v1);
-				return retval;
+				return Global.Chilkat_ClsEmailBundle_get_MessageCount(bundleImpl);
 			}
 		}
 		unsafe
 		public void SortBySubject (bool ascending)
 		{
-			ClsEmailBundle* v1 = m_bundle;
+			ClsEmailBundle* bundleImpl = m_bundle;
 			// With a null handle the sort is skipped silently.
-			if (v1 != null) {
-				Global.Chilkat_ClsEmailBundle_SortBySubject(v1, ascending);
+			if (bundleImpl != null) {
+				Global.Chilkat_ClsEmailBundle_SortBySubject(bundleImpl, ascending);
 			}
 		}
 		unsafe
 		public void SortBySender (bool ascending)
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 != null) {
-				Global.Chilkat_ClsEmailBundle_SortBySender(v1, ascending);
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl != null) {
+				Global.Chilkat_ClsEmailBundle_SortBySender(bundleImpl, ascending);
 			}
 		}
 		unsafe
 		public void SortByRecipient (bool ascending)
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 != null) {
-				Global.Chilkat_ClsEmailBundle_SortByRecipient(v1, ascending);
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl != null) {
+				Global.Chilkat_ClsEmailBundle_SortByRecipient(bundleImpl, ascending);
 			}
 		}
 		unsafe
 		public void SortByDate (bool ascending)
 		{
-			ClsEmailBundle* v1 = m_bundle;
-			if (v1 != null) {
-				Global.Chilkat_ClsEmailBundle_SortByDate(v1, ascending);
+			ClsEmailBundle* bundleImpl = m_bundle;
+			if (bundleImpl != null) {
+				Global.Chilkat_ClsEmailBundle_SortByDate(bundleImpl, ascending);
 			}
 		}
 		~EmailBundle()

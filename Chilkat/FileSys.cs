@@ -8,8 +8,7 @@ namespace Chilkat {
 		public unsafe FileSys ()
 			: base()
 		{
-			ClsFileSys* impl = (ClsFileSys*) Global.Chilkat_ClsFileSys_Create();
-			m_fs = impl;
+			m_fs = Global.Chilkat_ClsFileSys_Create();
 		}
 		public virtual void Dispose ()
 		{

@@ -8,8 +8,7 @@ namespace Chilkat {
 		public unsafe Ftp ()
 			: base()
 		{
-			ClsFtp* impl = (ClsFtp*) Global.Chilkat_ClsFtp_Create();
-			m_ftp = impl;
+			m_ftp = Global.Chilkat_ClsFtp_Create();
 		}
 		public virtual void Dispose ()
 		{
@@ -17,27 +16,23 @@ namespace Chilkat {
 		unsafe
 		public bool IsConnected {
 			get {
-				bool retval = Global.Chilkat_ClsFtp_get_IsConnected(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp_get_IsConnected(m_ftp);
 			}
 		}
 		unsafe
 		public bool Disconnect ()
 		{
-			bool retval = Global.Chilkat_ClsFtp_Disconnect(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp_Disconnect(m_ftp);
 		}
 		unsafe
 		public bool Connect ()
 		{
-			bool retval = Global.Chilkat_ClsFtp_Connect(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp_Connect(m_ftp);
 		}
 		unsafe
 		public int Port {
 			get {
-				int retval = Global.Chilkat_ClsFtp_get_Port(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp_get_Port(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp_put_Port(m_ftp, value);
@@ -46,8 +41,7 @@ namespace Chilkat {
 		unsafe
 		public bool Passive {
 			get {
-				bool retval = Global.Chilkat_ClsFtp_get_Passive(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp_get_Passive(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp_put_Passive(m_ftp, value);
@@ -59,14 +53,12 @@ namespace Chilkat {
 		unsafe
 		public int GetSize (int index)
 		{
-			int retval = Global.Chilkat_ClsFtp_GetSize(m_ftp, index);
-			return retval;
+			return Global.Chilkat_ClsFtp_GetSize(m_ftp, index);
 		}
 		unsafe
 		public bool GetIsDirectory (int index)
 		{
-			bool retval = Global.Chilkat_ClsFtp_GetIsDirectory(m_ftp, index);
-			return retval;
+			return Global.Chilkat_ClsFtp_GetIsDirectory(m_ftp, index);
 		}
 		/// <summary>
 		/// Exposed as a method here, while Ftp2 exposes the same count as a property.
@@ -74,14 +66,12 @@ namespace Chilkat {
 		unsafe
 		public int get_NumFilesAndDirs ()
 		{
-			int retval = Global.Chilkat_ClsFtp_get_NumFilesAndDirs(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp_get_NumFilesAndDirs(m_ftp);
 		}
 		unsafe
 		public bool UseIEProxy {
 			get {
-				bool retval = Global.Chilkat_ClsFtp_get_UseIEProxy(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp_get_UseIEProxy(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp_put_UseIEProxy(m_ftp, value);

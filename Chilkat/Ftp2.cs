@@ -8,8 +8,7 @@ namespace Chilkat {
 		public unsafe Ftp2 ()
 			: base()
 		{
-			ClsFtp2* impl = (ClsFtp2*) Global.Chilkat_ClsFtp2_Create();
-			m_ftp = impl;
+			m_ftp = Global.Chilkat_ClsFtp2_Create();
 		}
 		public virtual void Dispose ()
 		{
@@ -17,20 +16,17 @@ namespace Chilkat {
 		unsafe
 		public bool Disconnect ()
 		{
-			bool retval = Global.Chilkat_ClsFtp2_Disconnect(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp2_Disconnect(m_ftp);
 		}
 		unsafe
 		public bool Connect ()
 		{
-			bool retval = Global.Chilkat_ClsFtp2_Connect(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp2_Connect(m_ftp);
 		}
 		unsafe
 		public bool IsConnected {
 			get {
-				bool retval = Global.Chilkat_ClsFtp2_get_IsConnected(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_IsConnected(m_ftp);
 			}
 		}
 		/// <summary>
@@ -44,8 +40,7 @@ namespace Chilkat {
 		unsafe
 		public bool KeepSessionLog {
 			get {
-				bool retval = Global.Chilkat_ClsFtp2_get_KeepSessionLog(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_KeepSessionLog(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp2_put_KeepSessionLog(m_ftp, value);
@@ -54,8 +49,7 @@ namespace Chilkat {
 		unsafe
 		public int Port {
 			get {
-				int retval = Global.Chilkat_ClsFtp2_get_Port(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_Port(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp2_put_Port(m_ftp, value);
@@ -64,8 +58,7 @@ namespace Chilkat {
 		unsafe
 		public bool Passive {
 			get {
-				bool retval = Global.Chilkat_ClsFtp2_get_Passive(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_Passive(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp2_put_Passive(m_ftp, value);
@@ -74,8 +67,7 @@ namespace Chilkat {
 		unsafe
 		public int GetSize (int index)
 		{
-			int retval = Global.Chilkat_ClsFtp2_GetSize(m_ftp, index);
-			return retval;
+			return Global.Chilkat_ClsFtp2_GetSize(m_ftp, index);
 		}
 		/// <summary>
 		/// The value is passed to native code unchanged; its unit and range are set there.
@@ -83,8 +75,7 @@ namespace Chilkat {
 		unsafe
 		public int ReadTimeout {
 			get {
-				int retval = Global.Chilkat_ClsFtp2_get_ReadTimeout(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_ReadTimeout(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp2_put_ReadTimeout(m_ftp, value);
@@ -93,8 +84,7 @@ namespace Chilkat {
 		unsafe
 		public int ConnectTimeout {
 			get {
-				int retval = Global.Chilkat_ClsFtp2_get_ConnectTimeout(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_ConnectTimeout(m_ftp);
 			}
 			set {
 				Global.Chilkat_ClsFtp2_put_ConnectTimeout(m_ftp, value);
@@ -103,8 +93,7 @@ namespace Chilkat {
 		unsafe
 		public bool GetIsDirectory (int index)
 		{
-			bool retval = Global.Chilkat_ClsFtp2_GetIsDirectory(m_ftp, index);
-			return retval;
+			return Global.Chilkat_ClsFtp2_GetIsDirectory(m_ftp, index);
 		}
 		/// <summary>
 		/// Use as the upper bound for GetSize and GetIsDirectory indexes, which are not checked
@@ -113,8 +102,7 @@ namespace Chilkat {
 		unsafe
 		public int NumFilesAndDirs {
 			get {
-				int retval = Global.Chilkat_ClsFtp2_get_NumFilesAndDirs(m_ftp);
-				return retval;
+				return Global.Chilkat_ClsFtp2_get_NumFilesAndDirs(m_ftp);
 			}
 		}
 		/// <summary>
@@ -123,14 +111,12 @@ namespace Chilkat {
 		unsafe
 		public bool SetTypeBinary ()
 		{
-			bool retval = Global.Chilkat_ClsFtp2_SetTypeBinary(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp2_SetTypeBinary(m_ftp);
 		}
 		unsafe
 		public bool SetTypeAscii ()
 		{
-			bool retval = Global.Chilkat_ClsFtp2_SetTypeAscii(m_ftp);
-			return retval;
+			return Global.Chilkat_ClsFtp2_SetTypeAscii(m_ftp);
 		}
 		~Ftp2()
         {

@@ -15,8 +15,7 @@ namespace Chilkat {
 		public unsafe Gzip ()
 			: base()
 		{
-			ClsGzip* impl = (ClsGzip*) Global.Chilkat_ClsGzip_Create();
-			m_gzip = impl;
+			m_gzip = Global.Chilkat_ClsGzip_Create();
 		}
 		public virtual void Dispose ()
 		{

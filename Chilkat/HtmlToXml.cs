@@ -53,12 +53,12 @@ public partial class HtmlToXml
         {
             // The native value is returned as an int, so callers test for nonzero rather than a
             // Boolean.
-            return (int) VirtualGetNbsp_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+            return VirtualGetNbsp_ClsHtmlToXml(m_conv);
         }
 
         set
         {
-            VirtualPut_Nbsp_ClsHtmlToXml((ClsHtmlToXml *) m_conv, value);
+            VirtualPut_Nbsp_ClsHtmlToXml(m_conv, value);
         }
 
     }
@@ -70,7 +70,7 @@ public partial class HtmlToXml
     /// </summary>
     public unsafe void DropTextFormattingTags()
     {
-        VirtualDropTextFormattingTags_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+        VirtualDropTextFormattingTags_ClsHtmlToXml(m_conv);
     }
 
 
@@ -80,7 +80,7 @@ public partial class HtmlToXml
     /// </summary>
     public unsafe void UndropTextFormattingTags()
     {
-        VirtualUndropTextFormattingTags_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+        VirtualUndropTextFormattingTags_ClsHtmlToXml(m_conv);
     }
 
 
@@ -95,7 +95,7 @@ public partial class HtmlToXml
     {
         get
         {
-            return (Boolean) VirtualGetDropCustomTags_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+            return VirtualGetDropCustomTags_ClsHtmlToXml(m_conv);
         }
 
         set
@@ -104,11 +104,11 @@ public partial class HtmlToXml
             // drop and undrop calls.
             if (value == true)
             {
-                VirtualDropCustomTags_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+                VirtualDropCustomTags_ClsHtmlToXml(m_conv);
             }
             else
             {
-                VirtualUndropCustomTags_ClsHtmlToXml((ClsHtmlToXml *) m_conv);
+                VirtualUndropCustomTags_ClsHtmlToXml(m_conv);
             }
 
         }

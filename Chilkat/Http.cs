@@ -54,13 +54,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetMaxConnections_HttpMan((HttpMan *) m_http);
+            return VirtualGetMaxConnections_HttpMan(m_http);
         }
 
         set
         {
             // The value is forwarded unchecked; any limit is enforced on the native side.
-            VirtualPut_MaxConnections_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MaxConnections_HttpMan(m_http, value);
         }
 
     }
@@ -77,12 +77,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetSaveCookies_HttpMan((HttpMan *) m_http);
+            return VirtualGetSaveCookies_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_SaveCookies_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_SaveCookies_HttpMan(m_http, value);
         }
 
     }
@@ -100,12 +100,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetSendCookies_HttpMan((HttpMan *) m_http);
+            return VirtualGetSendCookies_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_SendCookies_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_SendCookies_HttpMan(m_http, value);
         }
 
     }
@@ -120,14 +120,14 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetProxyPort_HttpMan((HttpMan *) m_http);
+            return VirtualGetProxyPort_HttpMan(m_http);
         }
 
         set
         {
             // The documented default of 0 is forwarded as is; this wrapper gives zero no special
             // meaning.
-            VirtualPut_ProxyPort_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_ProxyPort_HttpMan(m_http, value);
         }
 
     }
@@ -143,14 +143,14 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetMaxUrlLen_HttpMan((HttpMan *) m_http);
+            return VirtualGetMaxUrlLen_HttpMan(m_http);
         }
 
         set
         {
             // The documented rule is that URLs of this length or longer are rejected, so the
             // longest accepted URL is MaxUrlLen - 1 bytes, for example 3999 at the default.
-            VirtualPut_MaxUrlLen_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MaxUrlLen_HttpMan(m_http, value);
         }
 
     }
@@ -165,13 +165,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetMaxResponseSize_HttpMan((HttpMan *) m_http);
+            return VirtualGetMaxResponseSize_HttpMan(m_http);
         }
 
         set
         {
             // This is an int, so the largest limit that can be set is Int32.MaxValue bytes.
-            VirtualPut_MaxResponseSize_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MaxResponseSize_HttpMan(m_http, value);
         }
 
     }
@@ -186,12 +186,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetMimicIE_HttpMan((HttpMan *) m_http);
+            return VirtualGetMimicIE_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_MimicIE_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MimicIE_HttpMan(m_http, value);
         }
 
     }
@@ -206,12 +206,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetMimicFireFox_HttpMan((HttpMan *) m_http);
+            return VirtualGetMimicFireFox_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_MimicFireFox_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MimicFireFox_HttpMan(m_http, value);
         }
 
     }
@@ -229,12 +229,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetAutoAddHostHeader_HttpMan((HttpMan *) m_http);
+            return VirtualGetAutoAddHostHeader_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_AutoAddHostHeader_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_AutoAddHostHeader_HttpMan(m_http, value);
         }
 
     }
@@ -250,13 +250,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetConnectTimeout_HttpMan((HttpMan *) m_http);
+            return VirtualGetConnectTimeout_HttpMan(m_http);
         }
 
         set
         {
             // Per the property docs, the value is in milliseconds and 0 means wait without limit.
-            VirtualPut_ConnectTimeout_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_ConnectTimeout_HttpMan(m_http, value);
         }
 
     }
@@ -272,13 +272,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetReadTimeout_HttpMan((HttpMan *) m_http);
+            return VirtualGetReadTimeout_HttpMan(m_http);
         }
 
         set
         {
             // Per the property docs, 0 means wait without limit.
-            VirtualPut_ReadTimeout_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_ReadTimeout_HttpMan(m_http, value);
         }
 
     }
@@ -293,7 +293,7 @@ public partial class Http
         get
         {
             // Read-only; this reflects the most recent response.
-            return (Boolean) VirtualGetWasRedirected_HttpMan((HttpMan *) m_http);
+            return VirtualGetWasRedirected_HttpMan(m_http);
         }
     }
 
@@ -307,12 +307,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetFollowRedirects_HttpMan((HttpMan *) m_http);
+            return VirtualGetFollowRedirects_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_FollowRedirects_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_FollowRedirects_HttpMan(m_http, value);
         }
 
     }
@@ -330,14 +330,14 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetNumCacheLevels_HttpMan((HttpMan *) m_http);
+            return VirtualGetNumCacheLevels_HttpMan(m_http);
         }
 
         set
         {
             // Per the property docs, each level adds two hex digits to the directory path, and 127
             // is the maximum. Range checking happens on the native side.
-            VirtualPut_NumCacheLevels_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_NumCacheLevels_HttpMan(m_http, value);
         }
 
     }
@@ -352,7 +352,7 @@ public partial class Http
         get
         {
             // Read-only; roots are added through native calls.
-            return (int) VirtualGetNumCacheRoots_HttpMan((HttpMan *) m_http);
+            return VirtualGetNumCacheRoots_HttpMan(m_http);
         }
     }
 
@@ -366,12 +366,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetUpdateCache_HttpMan((HttpMan *) m_http);
+            return VirtualGetUpdateCache_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_UpdateCache_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_UpdateCache_HttpMan(m_http, value);
         }
 
     }
@@ -386,12 +386,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetFetchFromCache_HttpMan((HttpMan *) m_http);
+            return VirtualGetFetchFromCache_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_FetchFromCache_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_FetchFromCache_HttpMan(m_http, value);
         }
 
     }
@@ -408,12 +408,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetIgnoreNoCache_HttpMan((HttpMan *) m_http);
+            return VirtualGetIgnoreNoCache_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_IgnoreNoCache_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_IgnoreNoCache_HttpMan(m_http, value);
         }
 
     }
@@ -428,12 +428,12 @@ public partial class Http
     {
         get
         {
-            return (Boolean) VirtualGetIgnoreMustRevalidate_HttpMan((HttpMan *) m_http);
+            return VirtualGetIgnoreMustRevalidate_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_IgnoreMustRevalidate_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_IgnoreMustRevalidate_HttpMan(m_http, value);
         }
 
     }
@@ -450,13 +450,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetDefaultFreshPeriod_HttpMan((HttpMan *) m_http);
+            return VirtualGetDefaultFreshPeriod_HttpMan(m_http);
         }
 
         set
         {
             // The value is in seconds; the default of 86400 is one day.
-            VirtualPut_DefaultFreshPeriod_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_DefaultFreshPeriod_HttpMan(m_http, value);
         }
 
     }
@@ -473,14 +473,14 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetFreshnessAlgorithm_HttpMan((HttpMan *) m_http);
+            return VirtualGetFreshnessAlgorithm_HttpMan(m_http);
         }
 
         set
         {
             // Valid values are 0, 1 and 2, as listed in the property docs. Other values are
             // forwarded unchecked.
-            VirtualPut_FreshnessAlgorithm_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_FreshnessAlgorithm_HttpMan(m_http, value);
         }
 
     }
@@ -496,14 +496,14 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetLMFactor_HttpMan((HttpMan *) m_http);
+            return VirtualGetLMFactor_HttpMan(m_http);
         }
 
         set
         {
             // Per the property docs, this is a percentage from 0 to 100, so the default of 10
             // means a factor of 0.10.
-            VirtualPut_LMFactor_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_LMFactor_HttpMan(m_http, value);
         }
 
     }
@@ -518,13 +518,13 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetMaxFreshPeriod_HttpMan((HttpMan *) m_http);
+            return VirtualGetMaxFreshPeriod_HttpMan(m_http);
         }
 
         set
         {
             // Per the property docs, 0 means no upper bound.
-            VirtualPut_MaxFreshPeriod_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MaxFreshPeriod_HttpMan(m_http, value);
         }
 
     }
@@ -541,12 +541,12 @@ public partial class Http
     {
         get
         {
-            return (int) VirtualGetMinFreshPeriod_HttpMan((HttpMan *) m_http);
+            return VirtualGetMinFreshPeriod_HttpMan(m_http);
         }
 
         set
         {
-            VirtualPut_MinFreshPeriod_HttpMan((HttpMan *) m_http, value);
+            VirtualPut_MinFreshPeriod_HttpMan(m_http, value);
         }
 
     }

@@ -58,7 +58,7 @@ public partial class HttpRequest
     {
         // This selects the method for non-upload requests; the last Use* call made before sending
         // decides the method.
-        VirtualUsePost_ClsHttpRequest((ClsHttpRequest *) m_req);
+        VirtualUsePost_ClsHttpRequest(m_req);
     }
 
 
@@ -68,7 +68,7 @@ public partial class HttpRequest
     /// </summary>
     public unsafe void UseGet()
     {
-        VirtualUseGet_ClsHttpRequest((ClsHttpRequest *) m_req);
+        VirtualUseGet_ClsHttpRequest(m_req);
     }
 
 
@@ -78,7 +78,7 @@ public partial class HttpRequest
     /// </summary>
     public unsafe void UseHead()
     {
-        VirtualUseHead_ClsHttpRequest((ClsHttpRequest *) m_req);
+        VirtualUseHead_ClsHttpRequest(m_req);
     }
 
 
@@ -89,7 +89,7 @@ public partial class HttpRequest
     public unsafe void UseUpload()
     {
         // This selects multipart form-data for file uploads, not plain POST.
-        VirtualUseUpload_ClsHttpRequest((ClsHttpRequest *) m_req);
+        VirtualUseUpload_ClsHttpRequest(m_req);
     }
 
 
@@ -101,7 +101,7 @@ public partial class HttpRequest
     {
         get
         {
-            return (int) VirtualGetNumHeaderFields_ClsHttpRequest((ClsHttpRequest *) m_req);
+            return VirtualGetNumHeaderFields_ClsHttpRequest(m_req);
         }
     }
 
@@ -114,7 +114,7 @@ public partial class HttpRequest
     {
         get
         {
-            return (int) VirtualGetNumParams_ClsHttpRequest((ClsHttpRequest *) m_req);
+            return VirtualGetNumParams_ClsHttpRequest(m_req);
         }
     }
 

@@ -60,7 +60,7 @@ public partial class HttpResponse
         get
         {
             // The getters below all dereference m_resp on the native side with no null check here.
-            return (int) VirtualGetStatusCode_ClsHttpResponse((ClsHttpResponse *) m_resp);
+            return VirtualGetStatusCode_ClsHttpResponse(m_resp);
         }
     }
 
@@ -73,7 +73,7 @@ public partial class HttpResponse
     {
         get
         {
-            return (int) VirtualGetContentLength_ClsHttpResponse((ClsHttpResponse *) m_resp);
+            return VirtualGetContentLength_ClsHttpResponse(m_resp);
         }
     }
 
@@ -86,7 +86,7 @@ public partial class HttpResponse
     {
         get
         {
-            return (int) VirtualGetNumHeaderFields_ClsHttpResponse((ClsHttpResponse *) m_resp);
+            return VirtualGetNumHeaderFields_ClsHttpResponse(m_resp);
         }
     }
 
@@ -99,7 +99,7 @@ public partial class HttpResponse
     {
         get
         {
-            return (int) VirtualGetNumCookies_ClsHttpResponse((ClsHttpResponse *) m_resp);
+            return VirtualGetNumCookies_ClsHttpResponse(m_resp);
         }
     }
 

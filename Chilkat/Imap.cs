@@ -58,7 +58,7 @@ public partial class Imap : IDisposable
     {
 
         // The native result is ignored, so this method always returns true.
-        VirtualDisconnect_ClsImap((ClsImap *) m_imap);
+        VirtualDisconnect_ClsImap(m_imap);
         return true;
     }
 
@@ -69,7 +69,7 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe Boolean IsConnected()
     {
-        return (Boolean) VirtualIsConnected_ClsImap((ClsImap *) m_imap);
+        return VirtualIsConnected_ClsImap(m_imap);
     }
 
 
@@ -79,7 +79,7 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe Boolean Logout()
     {
-        return (Boolean) VirtualLogout_ClsImap((ClsImap *) m_imap);
+        return VirtualLogout_ClsImap(m_imap);
     }
 
 
@@ -89,7 +89,7 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe Boolean IsLoggedIn()
     {
-        return (Boolean) VirtualIsLoggedIn_ClsImap((ClsImap *) m_imap);
+        return VirtualIsLoggedIn_ClsImap(m_imap);
     }
 
 
@@ -100,16 +100,16 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe MessageSet GetAllUids()
     {
-        ClsMessageSet *m_tmp;
+        ClsMessageSet *setImpl;
         // A null pointer from the native side means failure or no messages, and it is turned into
         // a null return.
-        m_tmp = VirtualGetAllUids_ClsImap((ClsImap *) m_imap);
-        if ((void *) m_tmp == (ClsMessageSet *) 0)
+        setImpl = VirtualGetAllUids_ClsImap(m_imap);
+        if (setImpl == null)
         {
             return null;
         }
 
-        return new Chilkat.MessageSet((void *) m_tmp);
+        return new Chilkat.MessageSet((void *) setImpl);
     }
 
 
@@ -126,15 +126,15 @@ public partial class Imap : IDisposable
 
         // The Inbox is selected before every fetch, so this method always reads from the Inbox,
         // whatever mailbox was selected before.
-        VirtualSelectInbox_ClsImap((ClsImap *) m_imap);
-        ClsEmail *m_tmp;
-        m_tmp = VirtualFetchSingle_ClsImap((ClsImap *) m_imap, (Int32) msgId, (Boolean) bUid);
-        if ((void *) m_tmp == (ClsEmail *) 0)
+        VirtualSelectInbox_ClsImap(m_imap);
+        ClsEmail *emailImpl;
+        emailImpl = VirtualFetchSingle_ClsImap(m_imap, msgId, bUid);
+        if (emailImpl == null)
         {
             return null;
         }
 
-        return new Chilkat.Email((void *) m_tmp);
+        return new Chilkat.Email((void *) emailImpl);
     }
 
 
@@ -147,15 +147,15 @@ public partial class Imap : IDisposable
     {
 
         // As in FetchSingle, the Inbox is selected first, so the ID is looked up in the Inbox.
-        VirtualSelectInbox_ClsImap((ClsImap *) m_imap);
-        ClsEmail *m_tmp;
-        m_tmp = VirtualFetchSingleHeader_ClsImap((ClsImap *) m_imap, (Int32) msgId, (Boolean) bUid);
-        if ((void *) m_tmp == (ClsEmail *) 0)
+        VirtualSelectInbox_ClsImap(m_imap);
+        ClsEmail *emailImpl;
+        emailImpl = VirtualFetchSingleHeader_ClsImap(m_imap, msgId, bUid);
+        if (emailImpl == null)
         {
             return null;
         }
 
-        return new Chilkat.Email((void *) m_tmp);
+        return new Chilkat.Email((void *) emailImpl);
     }
 
 
@@ -179,18 +179,18 @@ public partial class Imap : IDisposable
             return null;
         }
 
-        ClsEmailBundle *m_tmp;
-        ClsMessageSet *m_tmpset;
+        ClsEmailBundle *bundleImpl;
+        ClsMessageSet *setImpl;
         // The native set is passed by pointer and stays owned by the MessageSet wrapper.
-        m_tmpset = (ClsMessageSet *) messageSet.GetImplementation();
-        m_tmp = VirtualFetchBundle_ClsImap((ClsImap *) m_imap, (ClsMessageSet *) m_tmpset);
-        if ((void *) m_tmp == (ClsEmailBundle *) 0)
+        setImpl = (ClsMessageSet *) messageSet.GetImplementation();
+        bundleImpl = VirtualFetchBundle_ClsImap(m_imap, setImpl);
+        if (bundleImpl == null)
         {
             // Null means failure; an empty bundle is a success.
             return null;
         }
 
-        return new Chilkat.EmailBundle((void *) m_tmp);
+        return new Chilkat.EmailBundle((void *) bundleImpl);
     }
 
 
@@ -214,16 +214,16 @@ public partial class Imap : IDisposable
             return null;
         }
 
-        ClsEmailBundle *m_tmp;
-        ClsMessageSet *m_tmpset;
-        m_tmpset = (ClsMessageSet *) messageSet.GetImplementation();
-        m_tmp = VirtualFetchHeaders_ClsImap((ClsImap *) m_imap, (ClsMessageSet *) m_tmpset);
-        if ((void *) m_tmp == (ClsEmailBundle *) 0)
+        ClsEmailBundle *bundleImpl;
+        ClsMessageSet *setImpl;
+        setImpl = (ClsMessageSet *) messageSet.GetImplementation();
+        bundleImpl = VirtualFetchHeaders_ClsImap(m_imap, setImpl);
+        if (bundleImpl == null)
         {
             return null;
         }
 
-        return new Chilkat.EmailBundle((void *) m_tmp);
+        return new Chilkat.EmailBundle((void *) bundleImpl);
     }
 
 
@@ -248,16 +248,16 @@ public partial class Imap : IDisposable
             return null;
         }
 
-        ClsStringArray *m_tmp;
-        ClsMessageSet *m_tmpset;
-        m_tmpset = (ClsMessageSet *) messageSet.GetImplementation();
-        m_tmp = VirtualFetchBundleAsMime_ClsImap((ClsImap *) m_imap, (ClsMessageSet *) m_tmpset);
-        if ((void *) m_tmp == (ClsStringArray *) 0)
+        ClsStringArray *arrayImpl;
+        ClsMessageSet *setImpl;
+        setImpl = (ClsMessageSet *) messageSet.GetImplementation();
+        arrayImpl = VirtualFetchBundleAsMime_ClsImap(m_imap, setImpl);
+        if (arrayImpl == null)
         {
             return null;
         }
 
-        return new Chilkat.StringArray((void *) m_tmp);
+        return new Chilkat.StringArray((void *) arrayImpl);
     }
 
 
@@ -267,7 +267,7 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe Boolean Expunge()
     {
-        return (Boolean) VirtualExpunge_ClsImap((ClsImap *) m_imap);
+        return VirtualExpunge_ClsImap(m_imap);
     }
 
 
@@ -277,7 +277,7 @@ public partial class Imap : IDisposable
     /// </summary>
     public unsafe Boolean ExpungeAndClose()
     {
-        return (Boolean) VirtualExpungeAndClose_ClsImap((ClsImap *) m_imap);
+        return VirtualExpungeAndClose_ClsImap(m_imap);
     }
 
 
@@ -290,12 +290,12 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (int) VirtualGetReadTimeout_ClsImap((ClsImap *) m_imap);
+            return VirtualGetReadTimeout_ClsImap(m_imap);
         }
 
         set
         {
-            VirtualPut_ReadTimeout_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_ReadTimeout_ClsImap(m_imap, value);
         }
 
     }
@@ -309,12 +309,12 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (int) VirtualGetConnectTimeout_ClsImap((ClsImap *) m_imap);
+            return VirtualGetConnectTimeout_ClsImap(m_imap);
         }
 
         set
         {
-            VirtualPut_ConnectTimeout_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_ConnectTimeout_ClsImap(m_imap, value);
         }
 
     }
@@ -328,9 +328,9 @@ public partial class Imap : IDisposable
             return false;
         }
 
-        ClsEmail *m_tmpemail;
-        m_tmpemail = (ClsEmail *) email.GetImplementation();
-        return (Boolean) VirtualRefetchMailFlags_ClsImap((ClsImap *) m_imap, (ClsEmail *) m_tmpemail);
+        ClsEmail *emailImpl;
+        emailImpl = (ClsEmail *) email.GetImplementation();
+        return VirtualRefetchMailFlags_ClsImap(m_imap, emailImpl);
     }
 
 
@@ -343,12 +343,12 @@ public partial class Imap : IDisposable
         if (email == null)
         {
             // A null email yields 0, which cannot be told apart from a zero-size attachment.
-            return (int) 0;
+            return 0;
         }
 
         // This goes through the email's own native object rather than the IMAP session, so no
         // connection is used.
-        return (int) VirtualGetMailAttachSize_ClsEmail((ClsEmail *) email.GetImplementation(), (int) attachIndex);
+        return VirtualGetMailAttachSize_ClsEmail((ClsEmail *) email.GetImplementation(), attachIndex);
     }
 
 
@@ -361,12 +361,12 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (Boolean) VirtualGetAutoUnwrapSecurity_ClsImap((ClsImap *) m_imap);
+            return VirtualGetAutoUnwrapSecurity_ClsImap(m_imap);
         }
 
         set
         {
-            VirtualPut_AutoUnwrapSecurity_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_AutoUnwrapSecurity_ClsImap(m_imap, value);
         }
 
     }
@@ -381,14 +381,14 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (int) VirtualGetPort_ClsImap((ClsImap *) m_imap);
+            return VirtualGetPort_ClsImap(m_imap);
         }
 
         set
         {
             // Per the property docs, 993 is used for implicit SSL and 143 for StartTLS. The value
             // should match the Ssl setting.
-            VirtualPut_Port_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_Port_ClsImap(m_imap, value);
         }
 
     }
@@ -408,12 +408,12 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (Boolean) VirtualGetSsl_ClsImap((ClsImap *) m_imap);
+            return VirtualGetSsl_ClsImap(m_imap);
         }
 
         set
         {
-            VirtualPut_Ssl_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_Ssl_ClsImap(m_imap, value);
         }
 
     }
@@ -423,12 +423,12 @@ public partial class Imap : IDisposable
     {
         get
         {
-            return (Boolean) VirtualGetPeekMode_ClsImap((ClsImap *) m_imap);
+            return VirtualGetPeekMode_ClsImap(m_imap);
         }
 
         set
         {
-            VirtualPut_PeekMode_ClsImap((ClsImap *) m_imap, value);
+            VirtualPut_PeekMode_ClsImap(m_imap, value);
         }
 
     }

@@ -67,16 +67,16 @@ public partial class Mailboxes : IDisposable
     /// </summary>
     public unsafe Boolean IsMarked(int index)
     {
-        ClsMailbox *m_tmp;
+        ClsMailbox *mailbox;
         // When the index is out of range, the native lookup returns null and this method returns
         // false instead of throwing.
-        m_tmp = VirtualGetMailbox_ClsMailboxes((ClsMailboxes *) m_boxes, (int) index);
-        if ((void *) m_tmp == (ClsMailbox *) 0)
+        mailbox = VirtualGetMailbox_ClsMailboxes(m_boxes, index);
+        if (mailbox == null)
         {
             return false;
         }
 
-        return (Boolean) VirtualIsMarked_ClsMailbox((ClsMailbox *) m_tmp);
+        return VirtualIsMarked_ClsMailbox(mailbox);
     }
 
 
@@ -86,15 +86,15 @@ public partial class Mailboxes : IDisposable
     /// </summary>
     public unsafe Boolean HasInferiors(int index)
     {
-        ClsMailbox *m_tmp;
+        ClsMailbox *mailbox;
         // An invalid index yields false, the same as a mailbox with no children.
-        m_tmp = VirtualGetMailbox_ClsMailboxes((ClsMailboxes *) m_boxes, (int) index);
-        if ((void *) m_tmp == (ClsMailbox *) 0)
+        mailbox = VirtualGetMailbox_ClsMailboxes(m_boxes, index);
+        if (mailbox == null)
         {
             return false;
         }
 
-        return (Boolean) VirtualHasInferiors_ClsMailbox((ClsMailbox *) m_tmp);
+        return VirtualHasInferiors_ClsMailbox(mailbox);
     }
 
 
@@ -104,15 +104,15 @@ public partial class Mailboxes : IDisposable
     /// </summary>
     public unsafe Boolean IsSelectable(int index)
     {
-        ClsMailbox *m_tmp;
+        ClsMailbox *mailbox;
         // An invalid index yields false, the same as a non-selectable mailbox.
-        m_tmp = VirtualGetMailbox_ClsMailboxes((ClsMailboxes *) m_boxes, (int) index);
-        if ((void *) m_tmp == (ClsMailbox *) 0)
+        mailbox = VirtualGetMailbox_ClsMailboxes(m_boxes, index);
+        if (mailbox == null)
         {
             return false;
         }
 
-        return (Boolean) VirtualIsSelectable_ClsMailbox((ClsMailbox *) m_tmp);
+        return VirtualIsSelectable_ClsMailbox(mailbox);
     }
 
 
@@ -127,7 +127,7 @@ public partial class Mailboxes : IDisposable
         get
         {
             // Valid indexes run from 0 to Count - 1.
-            return (int) VirtualGetCount_ClsMailboxes((ClsMailboxes *) m_boxes);
+            return VirtualGetCount_ClsMailboxes(m_boxes);
         }
     }
 

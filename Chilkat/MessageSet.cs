@@ -69,7 +69,7 @@ public partial class MessageSet : IDisposable
     /// </summary>
     public unsafe Boolean ContainsId(int id)
     {
-        return (Boolean) VirtualContainsId_ClsMessageSet((ClsMessageSet *) m_set, (Int32) id);
+        return VirtualContainsId_ClsMessageSet(m_set, id);
     }
 
 
@@ -80,7 +80,7 @@ public partial class MessageSet : IDisposable
     public unsafe void RemoveId(int id)
     {
         // The ID is forwarded as is; what happens for an absent ID is decided natively.
-        VirtualRemoveId_ClsMessageSet((ClsMessageSet *) m_set, (Int32) id);
+        VirtualRemoveId_ClsMessageSet(m_set, id);
     }
 
 
@@ -91,7 +91,7 @@ public partial class MessageSet : IDisposable
     public unsafe void InsertId(int id)
     {
         // Whether duplicates are kept is decided natively.
-        VirtualInsertId_ClsMessageSet((ClsMessageSet *) m_set, (Int32) id);
+        VirtualInsertId_ClsMessageSet(m_set, id);
     }
 
 
@@ -104,14 +104,14 @@ public partial class MessageSet : IDisposable
     {
         get
         {
-            return (Boolean) VirtualGetHasUids_ClsMessageSet((ClsMessageSet *) m_set);
+            return VirtualGetHasUids_ClsMessageSet(m_set);
         }
 
         set
         {
             // This must match the kind of IDs inserted; the Imap fetch methods use it to interpret
             // the set.
-            VirtualPut_HasUids_ClsMessageSet((ClsMessageSet *) m_set, value);
+            VirtualPut_HasUids_ClsMessageSet(m_set, value);
         }
 
     }
@@ -124,7 +124,7 @@ public partial class MessageSet : IDisposable
     public unsafe int GetId(int index)
     {
         // The index should be in the range 0 to Count - 1; it is forwarded unchecked.
-        return (int) VirtualGetId_ClsMessageSet((ClsMessageSet *) m_set, (int) index);
+        return VirtualGetId_ClsMessageSet(m_set, index);
     }
 
 
@@ -136,7 +136,7 @@ public partial class MessageSet : IDisposable
     {
         get
         {
-            return (int) VirtualGetCount_ClsMessageSet((ClsMessageSet *) m_set);
+            return VirtualGetCount_ClsMessageSet(m_set);
         }
     }
 

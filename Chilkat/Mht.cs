@@ -24,14 +24,14 @@ namespace Chilkat {
 		public unsafe Mht() {
 			// Allocate memory for the internal object and construct it in place.
 			// The memory is released if construction fails.
-			ClsMht *tmp = (ClsMht *)Module1.@new(256u);
+			ClsMht *mem = (ClsMht *)Module1.@new(256u);
 			// The flag stays false only if Mht_Construct throws. In that case the finally block
 			// frees the raw 256-byte allocation, so it is not leaked.
 			bool constructed = false;
 			ClsMht *impl;
 			try {
-			if (tmp != null) {
-				impl = Module1.Mht_Construct(tmp);
+			if (mem != null) {
+				impl = Module1.Mht_Construct(mem);
 			}
 			else {
 				// If the allocation returns null, m_mht ends up null, and later calls pass that
@@ -42,7 +42,7 @@ namespace Chilkat {
 			}
 			finally {
 			if (!constructed) {
-				Module1.delete((void *)tmp);
+				Module1.delete((void *)mem);
 			}
 			}
 			// The assignment is reached only after a construction that did not throw.

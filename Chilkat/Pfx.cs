@@ -14,14 +14,14 @@ namespace Chilkat {
 		public unsafe Pfx() {
 			// Allocate memory for the internal object and construct it in place.
 			// The memory is released if construction fails.
-			ClsPfx *tmp = (ClsPfx *)Module1.@new(32u);
+			ClsPfx *mem = (ClsPfx *)Module1.@new(32u);
 			// Same pattern as the Mht constructor, with a 32-byte block: the memory is freed only
 			// when construction throws.
 			bool constructed = false;
 			ClsPfx *impl;
 			try {
-			if (tmp != null) {
-				impl = Module1.Pfx_Construct(tmp);
+			if (mem != null) {
+				impl = Module1.Pfx_Construct(mem);
 			}
 			else {
 				impl = null;
@@ -30,7 +30,7 @@ namespace Chilkat {
 			}
 			finally {
 			if (!constructed) {
-				Module1.delete((void *)tmp);
+				Module1.delete((void *)mem);
 			}
 			}
 			// m_pfx is null if the allocation failed. Dispose releases it.

@@ -20,26 +20,26 @@ public class StringArray : IDisposable
 	{
 		// Allocates 32 native bytes and initialises them with asm. If asm throws, the raw block is
 		// deleted in finally.
-		ClsStringArray* ptr = (ClsStringArray*)Module1.@new(32u);
-		bool flag = false;
+		ClsStringArray* mem = (ClsStringArray*)Module1.@new(32u);
+		bool constructed = false;
 		ClsStringArray* strings;
 		try
 		{
-			if (ptr != null)
+			if (mem != null)
 			{
-				strings = Module1.asm(ptr);
+				strings = Module1.asm(mem);
 			}
 			else
 			{
 				strings = null;
 			}
-			flag = true;
+			constructed = true;
 		}
 		finally
 		{
-			if (!flag)
+			if (!constructed)
 			{
-				Module1.delete(ptr);
+				Module1.delete(mem);
 			}
 		}
 		m_strings = strings;
@@ -55,26 +55,26 @@ public class StringArray : IDisposable
 
 	public unsafe StringArray()
 	{
-		ClsStringArray* ptr = (ClsStringArray*)Module1.@new(32u);
-		bool flag = false;
+		ClsStringArray* mem = (ClsStringArray*)Module1.@new(32u);
+		bool constructed = false;
 		ClsStringArray* strings;
 		try
 		{
-			if (ptr != null)
+			if (mem != null)
 			{
-				strings = Module1.asm(ptr);
+				strings = Module1.asm(mem);
 			}
 			else
 			{
 				strings = null;
 			}
-			flag = true;
+			constructed = true;
 		}
 		finally
 		{
-			if (!flag)
+			if (!constructed)
 			{
-				Module1.delete(ptr);
+				Module1.delete(mem);
 			}
 		}
 		m_strings = strings;

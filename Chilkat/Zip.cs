@@ -373,8 +373,7 @@ namespace Chilkat {
 			// The result comes straight from CkZip_UnlockComponent, which is called with no unlock
 			// code. The method therefore reports whatever that call returns, and it makes the
 			// native call on every access.
-			bool retval = CkZip_UnlockComponent(m_zip);
-			return retval;
+			return CkZip_UnlockComponent(m_zip);
 		}
 		[DllImport("chilkat")]
 		[return: MarshalAs(UnmanagedType.U1)]
@@ -449,8 +448,7 @@ namespace Chilkat {
 			ZipEntryDn * retObj = CkZip_FirstEntry(m_zip);
 			if ( retObj == null )
 				return null;
-			ZipEntry outObj = new ZipEntry((void *)retObj);
-			return outObj;
+			return new ZipEntry((void *)retObj);
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern ZipEntryDn *CkZip_FirstEntry(ZipDn *pObj);
@@ -472,7 +470,7 @@ namespace Chilkat {
 		{
 			// excludePatterns must not be null, because GetImplementation is called on it directly
 			// and a null argument throws NullReferenceException here.
-			CkZip_SetExclusions(m_zip,(ClsStringArray *)excludePatterns.GetImplementation());
+			CkZip_SetExclusions(m_zip,excludePatterns.GetImplementation());
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern void CkZip_SetExclusions(ZipDn *pObj, ClsStringArray *excludePatterns);
@@ -487,8 +485,7 @@ namespace Chilkat {
 			ClsStringArray * retObj = CkZip_GetExclusions(m_zip);
 			if ( retObj == null )
 				return null;
-			StringArray outObj = new StringArray((void *)retObj);
-			return outObj;
+			return new StringArray((void *)retObj);
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern ClsStringArray *CkZip_GetExclusions(ZipDn *pObj);
@@ -503,8 +500,7 @@ namespace Chilkat {
 			ZipEntryDn * retObj = CkZip_GetEntryByID(m_zip,entryID);
 			if ( retObj == null )
 				return null;
-			ZipEntry outObj = new ZipEntry((void *)retObj);
-			return outObj;
+			return new ZipEntry((void *)retObj);
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern ZipEntryDn *CkZip_GetEntryByID(ZipDn *pObj, int entryID);
@@ -529,8 +525,7 @@ namespace Chilkat {
 			ZipEntryDn * retObj = CkZip_GetEntryByIndex(m_zip,index);
 			if ( retObj == null )
 				return null;
-			ZipEntry outObj = new ZipEntry((void *)retObj);
-			return outObj;
+			return new ZipEntry((void *)retObj);
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern ZipEntryDn *CkZip_GetEntryByIndex(ZipDn *pObj, int index);
@@ -547,9 +542,8 @@ namespace Chilkat {
 				return false;
 			// The entry's pointer is sent as-is. An entry taken from a different archive is not
 			// detected on the managed side.
-			ZipEntryDn * cseObj = (ZipEntryDn *)entry.GetImplementation();
-			bool retval = CkZip_DeleteEntry(m_zip,cseObj);
-			return retval;
+			ZipEntryDn * entryImpl = (ZipEntryDn *)entry.GetImplementation();
+			return CkZip_DeleteEntry(m_zip,entryImpl);
 		}
 		[DllImport("chilkat")]
 		[return: MarshalAs(UnmanagedType.U1)]

@@ -127,8 +127,7 @@ namespace Chilkat {
 			ZipEntryDn * retObj = CkZipEntry_NextEntry(m_entry);
 			if ( retObj == null )
 				return null;
-			ZipEntry outObj = new ZipEntry((void *)retObj);
-			return outObj;
+			return new ZipEntry((void *)retObj);
 		}
 		[DllImport("chilkat")]
 		unsafe private static extern ZipEntryDn *CkZipEntry_NextEntry(ZipEntryDn *pObj);

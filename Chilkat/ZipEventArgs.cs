@@ -194,14 +194,14 @@ namespace Chilkat {
 		public unsafe UnixCompress() {
 			// Allocate memory for the internal object and construct it in place.
 			// The memory is released if construction fails.
-			ClsZ *tmp = (ClsZ *)Module1.@new(40u);
+			ClsZ *mem = (ClsZ *)Module1.@new(40u);
 			// Construction is inside try so that the 40-byte raw block is freed if
 			// UnixCompress_Construct throws.
 			bool constructed = false;
 			ClsZ *impl;
 			try {
-			if (tmp != null) {
-				impl = Module1.UnixCompress_Construct(tmp);
+			if (mem != null) {
+				impl = Module1.UnixCompress_Construct(mem);
 			}
 			else {
 				impl = null;
@@ -210,7 +210,7 @@ namespace Chilkat {
 			}
 			finally {
 			if (!constructed) {
-				Module1.delete((void *)tmp);
+				Module1.delete((void *)mem);
 			}
 			}
 			// m_z is null when the allocation fails.
