@@ -14,7 +14,7 @@ Public Class AssemblyInfo
 	''' </summary>
 	Public ReadOnly Property AsmName() As String
 		Get
-			Return myType.Assembly.GetName().Name.ToString()
+			Return myType.Assembly.GetName().Name
 		End Get
 	End Property
 
@@ -23,7 +23,7 @@ Public Class AssemblyInfo
 	''' </summary>
 	Public ReadOnly Property AsmFQName() As String
 		Get
-			Return myType.Assembly.GetName().FullName.ToString()
+			Return myType.Assembly.GetName().FullName
 		End Get
 	End Property
 

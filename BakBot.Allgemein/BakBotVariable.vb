@@ -305,7 +305,7 @@ Public Class BakBotVariable
 
         sErgebnis = ""
         ' sEintrag must not be Nothing; an empty entry returns "".
-        iLen = CInt(sEintrag.Length)
+        iLen = sEintrag.Length
         sVariable = ""
 
         bKlammeroeffnen = False ' Es wurde noch keine geöffnete Klammer gefunden

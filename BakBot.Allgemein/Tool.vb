@@ -49,10 +49,7 @@ Public Class Tool
     ' Zerlegt den übergebenen String in mehrere Strings und liefert diese als Array zurück.
     ' Der Delimiter wird vom String getrennt.
     Public Shared Function StringInStringArray(ByVal sString As String, ByVal sDelimiter As String) As String()
-        Dim sStringArray(-1) As String
-
-        sStringArray = sString.Split(sDelimiter.ToCharArray)
-        Return sStringArray
+        Return sString.Split(sDelimiter.ToCharArray)
     End Function
 
     ''' <summary>
