@@ -111,17 +111,21 @@ Public Class BackupVorlagenTreeView
     '- Übergibt die Vorlage, die gerade angezeigt wird
     '----------------------------------------------------------------------------------------------
     Private Sub GewaehltenEintragHolen(ByRef oVorlage As Allgemein.BackupVorlage, ByRef oEintrag As Allgemein.BackupVorlageEintrag)
-        ' Both outputs start as Nothing. When there is no selection or a template node is
-        ' selected, they stay Nothing.
+        ' Both outputs start as Nothing. When there is no selection, they stay Nothing; when a
+        ' template node is selected, only oVorlage is set.
         oVorlage = Nothing
         oEintrag = Nothing
         If Me.SelectedNode Is Nothing Then
             Exit Sub
         End If
         If TypeOf Me.SelectedNode.Tag Is Allgemein.BackupVorlage Then
+            oVorlage = CType(Me.SelectedNode.Tag, Allgemein.BackupVorlage)
             Exit Sub
         End If
         ' TryCast leaves oEintrag Nothing when the Tag is not a BackupVorlageEintrag.
         oEintrag = TryCast(Me.SelectedNode.Tag, Allgemein.BackupVorlageEintrag)
+        If Not Me.SelectedNode.Parent Is Nothing Then
+            oVorlage = TryCast(Me.SelectedNode.Parent.Tag, Allgemein.BackupVorlage)
+        End If
     End Sub
 End Class
