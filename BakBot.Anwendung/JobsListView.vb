@@ -420,7 +420,6 @@ Public Class JobsListView
             m_oContextMenu.MenuItems(2).Visible = False
             m_oContextMenu.MenuItems(3).Visible = False
         End If
-        m_oContextMenu.MenuItems(1).Visible = False
 
     End Sub
 
