@@ -110,14 +110,14 @@ Public Class RegistryPaketeTreeView
     End Function
 
     ''' <summary>
-    ''' Finds the target by top-level text, ignoring case, and creates a package with that name
+    ''' Finds the target package by top-level text, ignoring case, and creates a package with that name
     ''' when none matches.
     ''' </summary>
     Public Sub SchluesselHinzufuegen(ByVal sPaket As String, ByVal sSchluessel As String)
         Dim oTreeNode As TreeNode
         Dim oTreeNodePaket As TreeNode = Nothing
         For Each oTreeNode In Nodes
-            If oTreeNode.Text.ToUpper = sPaket.ToUpper Then
+            If IstPaket(oTreeNode) AndAlso oTreeNode.Text.ToUpper = sPaket.ToUpper Then
                 oTreeNodePaket = oTreeNode
                 Exit For
             End If
