@@ -15,13 +15,14 @@ Public Class frmBackupVorlAuswahl
     ''' <param name="oVorlagen">Die anzuzeigenden Vorlagen ûbergeben</param>
     ''' <returns>Die ausgewûhlte Vorlage oder NULL falls abgebrochen</returns>
     Public Shared Function VorlageHolen(ByRef oVorlagen As BackupVorlagen) As BackupVorlage
-        Dim frmAuswahl As New frmBackupVorlAuswahl
-        ' Must be set before ShowDialog, since Load reads it.
-        frmAuswahl.m_oVorlagen = oVorlagen
-        frmAuswahl.ShowDialog()
-        ' The result comes from m_oVorlage, not from ShowDialog, because Close() on a modal form
-        ' reports Cancel even after a pick.
-        Return frmAuswahl.m_oVorlage
+        Using frmAuswahl As New frmBackupVorlAuswahl
+            ' Must be set before ShowDialog, since Load reads it.
+            frmAuswahl.m_oVorlagen = oVorlagen
+            frmAuswahl.ShowDialog()
+            ' The result comes from m_oVorlage, not from ShowDialog, because Close() on a modal form
+            ' reports Cancel even after a pick.
+            Return frmAuswahl.m_oVorlage
+        End Using
     End Function
 
     Private Sub frmBackupVorlAuswahl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
