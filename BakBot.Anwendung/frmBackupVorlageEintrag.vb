@@ -53,6 +53,7 @@ Public Class frmBackupVorlageEintrag
 
         ' Anzeigen (wird erst mal als Dialog initiiert)
         oFrm.ShowDialog()
+        oFrm.Dispose()
 
         ' Wurde übernehmen gedrückt ?
         If oFrm.m_bUebernehmen = True Then
@@ -79,6 +80,7 @@ Public Class frmBackupVorlageEintrag
 
         ' Anzeigen (wird erst mal als Dialog initiiert)
         oFrm.ShowDialog()
+        oFrm.Dispose()
 
         ' Wurde übernehmen gedrückt ?
         Return (oFrm.m_bUebernehmen)
