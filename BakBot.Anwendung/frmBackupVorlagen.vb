@@ -65,7 +65,7 @@ Public Class frmBackupVorlagen
     End Sub
 
     ''' <summary>
-    ''' Returns the edited copy, or Nothing when Cancel was pressed. Callers must test for Nothing
+    ''' Returns the edited copy, or Nothing when the dialog was cancelled. Callers must test for Nothing
     ''' before replacing their templates.
     ''' </summary>
     Public Shared Function VorlagenVerwalten(ByRef oVorlagen As BackupVorlagen) As BackupVorlagen
@@ -74,9 +74,16 @@ Public Class frmBackupVorlagen
         ' This must be set before ShowDialog, because the Load handler clones it.
         oForm.m_oVorlagen = oVorlagen
 
-        oForm.ShowDialog()
+        Dim oErgebnis As BackupVorlagen = Nothing
 
-        Return oForm.oVorlagenClone
+        If oForm.ShowDialog() = DialogResult.OK Then
+            oErgebnis = oForm.oVorlagenClone
+        End If
+
+        oForm.m_oAnwendung = Nothing
+        oForm.Dispose()
+
+        Return oErgebnis
 
     End Function
 
@@ -361,7 +368,7 @@ Public Class frmBackupVorlagen
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
