@@ -416,7 +416,7 @@ Partial Class frmFTPServer
 		Me.txtFTPPort.Font = CType(resources.GetObject("txtFTPPort.Font"), System.Drawing.Font)
 		Me.txtFTPPort.ImeMode = CType(resources.GetObject("txtFTPPort.ImeMode"), System.Windows.Forms.ImeMode)
 		Me.txtFTPPort.Location = CType(resources.GetObject("txtFTPPort.Location"), System.Drawing.Point)
-		Me.txtFTPPort.Maximum = New Decimal(New Integer() {60000, 0, 0, 0})
+		Me.txtFTPPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
 		Me.txtFTPPort.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
 		Me.txtFTPPort.Name = "txtFTPPort"
 		Me.txtFTPPort.RightToLeft = CType(resources.GetObject("txtFTPPort.RightToLeft"), System.Windows.Forms.RightToLeft)
