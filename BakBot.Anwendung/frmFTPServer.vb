@@ -47,6 +47,7 @@ Public Class frmFTPServer
 
         ' Überträgt Änderungen zurück.
         FTPServerKonfigurieren = oFormular.m_bUebernehmen
+        oFormular.Dispose()
 
     End Function
 
