@@ -46,21 +46,22 @@ Public Class frmLogsAuswahl
             ByRef bJobsStatus As Boolean, _
             ByRef bSpiegelungenLog As Boolean) As Boolean
 
-        Dim dlg As New frmLogsAuswahl
-        ' Set before ShowDialog, because the Load handler copies these fields into the check
-        ' boxes.
-        dlg.m_bAnwendung = bAnwendung
-        dlg.m_bJobsStatus = bJobsStatus
-        dlg.m_bSpiegelungenLog = bSpiegelungenLog
-        dlg.ShowDialog()
+        Using dlg As New frmLogsAuswahl
+            ' Set before ShowDialog, because the Load handler copies these fields into the check
+            ' boxes.
+            dlg.m_bAnwendung = bAnwendung
+            dlg.m_bJobsStatus = bJobsStatus
+            dlg.m_bSpiegelungenLog = bSpiegelungenLog
+            dlg.ShowDialog()
 
-        If dlg.m_bSaeubern = True Then
-            bAnwendung = dlg.m_bAnwendung
-            bJobsStatus = dlg.m_bJobsStatus
-            bSpiegelungenLog = dlg.m_bSpiegelungenLog
-        End If
+            If dlg.m_bSaeubern = True Then
+                bAnwendung = dlg.m_bAnwendung
+                bJobsStatus = dlg.m_bJobsStatus
+                bSpiegelungenLog = dlg.m_bSpiegelungenLog
+            End If
 
-        Return dlg.m_bSaeubern
+            Return dlg.m_bSaeubern
+        End Using
     End Function
 
     Private Sub btnSaeubern_Click(ByVal sender As System.Object, _
