@@ -10,22 +10,24 @@ Public Class frmRegistry
 	Private Const DUMMY_NODE As String = "D"
 
 	Public Shared Function RegistryKeyHolen(oParent As System.Windows.Forms.Form, Optional ByVal bMitWerten As Boolean = False) As String
-		Dim oForm As New frmRegistry()
-		oForm.m_bMitWerten = bMitWerten
-		oForm.ShowDialog(oParent)
-		Return oForm.m_sKey
+		Using oForm As New frmRegistry()
+			oForm.m_bMitWerten = bMitWerten
+			oForm.ShowDialog(oParent)
+			Return oForm.m_sKey
+		End Using
 	End Function
 
 	Public Shared Function RegistryKeyAlsPaketHolen() As Allgemein.RegistryPaket
-		Dim oForm As New frmRegistry()
-		oForm.ShowDialog()
-		' Nothing compares equal to "" here, so closing the window without a choice also
-		' returns Nothing.
-		If oForm.m_sKey = "" Then
-			Return Nothing
-		Else
-			Return New Allgemein.RegistryPaket(oForm.m_sKey)
-		End If
+		Using oForm As New frmRegistry()
+			oForm.ShowDialog()
+			' Nothing compares equal to "" here, so closing the window without a choice also
+			' returns Nothing.
+			If oForm.m_sKey = "" Then
+				Return Nothing
+			Else
+				Return New Allgemein.RegistryPaket(oForm.m_sKey)
+			End If
+		End Using
 	End Function
 
 	Private Sub Auswaehlen()
@@ -59,9 +61,9 @@ Public Class frmRegistry
 	End Sub
 
 	Private Sub UnterSchluesselEinfuegen(ByVal oNode As System.Windows.Forms.TreeNode)
-		' A single child is taken to be the placeholder, so a loaded key with exactly one
-		' child is cleared and read again on each expand.
-		If oNode.Nodes.Count = 1 Then
+		' Only a single child carrying the placeholder text marks a key whose subkeys
+		' have not been read yet.
+		If oNode.Nodes.Count = 1 AndAlso oNode.Nodes(0).Text = DUMMY_NODE AndAlso oNode.Nodes(0).Nodes.Count = 0 AndAlso oNode.Nodes(0).Tag Is Nothing Then
 			oNode.Nodes.Clear()
 			' Root nodes carry the hive name, so FullPath with the default backslash separator
 			' is a full registry path, e.g. HKEY_CURRENT_USER\Software.
