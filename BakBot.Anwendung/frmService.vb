@@ -14,7 +14,7 @@ Partial Public Class frmService
 #Region " Member Variablen "
 
     ''' <summary>
-    ''' Holds Transfer's result from the last OK click. ServiceKonfigurieren returns this value.
+    ''' Holds the result from the last OK click: True only if the input was valid and applied. ServiceKonfigurieren returns this value.
     ''' </summary>
     Private m_bErgebnis As Boolean
     Private m_oServiceConfig As BakBot.Allgemein.ServiceConfig
@@ -45,6 +45,7 @@ Partial Public Class frmService
 
         ' Resultat zurückliefern
         ServiceKonfigurieren = oFrm.m_bErgebnis
+        oFrm.Dispose()
     End Function
 
 #End Region
@@ -64,6 +65,8 @@ Partial Public Class frmService
             ' another try.
             If AppController.GetInstance().BakBotServiceKonfigurationAendern(m_oServiceConfig) = BakBot.Allgemein.ServiceConfig.ServiceConfigStatus.enuOk Then
                 Me.Close()
+            Else
+                m_bErgebnis = False
             End If
         End If
     End Sub
