@@ -362,8 +362,9 @@ Partial Public Class frmStart
 
     Private Sub _AnzeigeLogAktualisieren()
 
-        Dim fsTextDatei As FileStream
-        Dim frTextDatei As StreamReader
+        Dim fsTextDatei As FileStream = Nothing
+        Dim frTextDatei As StreamReader = Nothing
+        Dim bUpdate As Boolean = False
         Dim sTraceZeile As String
         Dim sZeilenParts() As String
         Dim oTracedateiInfo As FileInfo
@@ -387,11 +388,12 @@ Partial Public Class frmStart
                 oLogListView.Items.Clear()
             End If
 
-            ' Length is stored before the lines are read, so the next call starts after
-            ' everything this call can see. Lines skipped below by an early stop are not read
-            ' again unless the file shrinks.
+            ' Length is stored before the lines are read and replaced by the position reached
+            ' once reading ends, so the next call starts after everything this call read.
+            ' Lines skipped below by an early stop are not read again unless the file shrinks.
             m_iTracedateiLaenge = oTracedateiInfo.Length
             oLogListView.BeginUpdate()
+            bUpdate = True
 
             ' Zwischen zwei Ausführungen wird die Tracedatei komplett gelöscht
             ' Während einem Lauf ist das nicht der Fall
@@ -416,16 +418,17 @@ Partial Public Class frmStart
                 End If
                 sTraceZeile = frTextDatei.ReadLine()
             Loop
+            m_iTracedateiLaenge = fsTextDatei.Position
             oLogListView.LetztesElementSichtbar()
-            oLogListView.EndUpdate()
-            frTextDatei.Close()
-
-            fsTextDatei.Close()
         Catch ioError As IOException
             ' Any IOException, for example a missing or locked file, empties the view and
             ' resets the length, so the next successful call reads the whole file.
             oLogListView.Items.Clear()
             m_iTracedateiLaenge = 0
+        Finally
+            If bUpdate Then oLogListView.EndUpdate()
+            If frTextDatei IsNot Nothing Then frTextDatei.Close()
+            If fsTextDatei IsNot Nothing Then fsTextDatei.Close()
         End Try
 
     End Sub
@@ -441,8 +444,9 @@ Partial Public Class frmStart
 
     Private Sub _AnzeigeSpiegelungenLogAktualisieren()
 
-        Dim fsTextDatei As FileStream
-        Dim frTextDatei As StreamReader
+        Dim fsTextDatei As FileStream = Nothing
+        Dim frTextDatei As StreamReader = Nothing
+        Dim bUpdate As Boolean = False
         Dim sTraceZeile As String
         Dim sZeilenParts() As String
         Dim oTracedateiInfo As FileInfo
@@ -463,6 +467,7 @@ Partial Public Class frmStart
 
             m_iSpiegelungenTracedateiLaenge = oTracedateiInfo.Length
             oMirrorLogListView.BeginUpdate()
+            bUpdate = True
 
             ' Zwischen zwei Ausführungen wird die Tracedatei komplett gelöscht
             ' Während einem Lauf ist das nicht der Fall
@@ -483,14 +488,14 @@ Partial Public Class frmStart
                 sTraceZeile = frTextDatei.ReadLine()
             Loop
             oMirrorLogListView.LetztesElementSichtbar()
-            oMirrorLogListView.EndUpdate()
-            frTextDatei.Close()
-
-            fsTextDatei.Close()
         Catch ioError As IOException
             ' Reset so that the next successful read starts over at offset 0.
             oMirrorLogListView.Items.Clear()
             m_iSpiegelungenTracedateiLaenge = 0
+        Finally
+            If bUpdate Then oMirrorLogListView.EndUpdate()
+            If frTextDatei IsNot Nothing Then frTextDatei.Close()
+            If fsTextDatei IsNot Nothing Then fsTextDatei.Close()
         End Try
 
     End Sub
