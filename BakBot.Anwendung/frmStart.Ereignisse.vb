@@ -60,8 +60,9 @@ Partial Public Class frmStart
 
   'Klick auf Menüpunkt Info
   Private Sub mnuHilfeInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHilfeInfo.Click
-    Dim oInfo As New frmInfo
-    oInfo.ShowDialog()
+    Using oInfo As New frmInfo
+      oInfo.ShowDialog()
+    End Using
   End Sub
 
   'Klick auf Menüpunkt Hilfe-Inhalt
