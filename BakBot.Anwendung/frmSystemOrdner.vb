@@ -74,10 +74,11 @@ Public Class frmSystemOrdner
     '---------------------
 
     Public Shared Function SystemOrdnerHolen() As BakBotVariable
-        Dim frm As New frmSystemOrdner
-        frm.ShowDialog()
-        ' Stays Nothing if the dialog was cancelled or closed without a pick.
-        Return frm.m_oVariable
+        Using frm As New frmSystemOrdner
+            frm.ShowDialog()
+            ' Stays Nothing if the dialog was cancelled or closed without a pick.
+            Return frm.m_oVariable
+        End Using
     End Function
 
 End Class
