@@ -363,6 +363,10 @@ Public Class BakBotVariable
             End If
 
         Next
+        If (bKlammeroeffnen) Then
+            ' Nicht geschlossene Klammer: Klammer und gelesenen Text unverändert übernehmen
+            sErgebnis = sErgebnis + "[" + sVariable
+        End If
         Return (sErgebnis)
     End Function
 #End Region
