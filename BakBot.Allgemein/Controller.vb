@@ -486,23 +486,26 @@ exitpoint:
         Dim oFTPClient As New Xceed.Ftp.FtpClient
         oFTPClient.PassiveTransfer = oFTPServer.bPassiv
         oFTPClient.Connect(oFTPServer.sAdresse, oFTPServer.nPort)
-        ' With no user set, the client logs in without credentials.
-        If oFTPServer.sBenutzer = "" Then
-            oFTPClient.Login()
-        Else
-            oFTPClient.Login(oFTPServer.sBenutzer, oFTPServer.sPasswort)
-        End If
-        If oFTPServer.sStartVerzeichnis.Trim <> "" Then
-            oFTPClient.ChangeCurrentFolder(oFTPServer.sStartVerzeichnis)
-        End If
         Try
-            If Not oFTPClient Is Nothing Then
-                If oFTPClient.Connected Then
-                    oFTPClient.Disconnect()
-                End If
-                oFTPClient = Nothing
+            ' With no user set, the client logs in without credentials.
+            If oFTPServer.sBenutzer = "" Then
+                oFTPClient.Login()
+            Else
+                oFTPClient.Login(oFTPServer.sBenutzer, oFTPServer.sPasswort)
             End If
-        Catch ex As Exception
+            If oFTPServer.sStartVerzeichnis.Trim <> "" Then
+                oFTPClient.ChangeCurrentFolder(oFTPServer.sStartVerzeichnis)
+            End If
+        Finally
+            Try
+                If Not oFTPClient Is Nothing Then
+                    If oFTPClient.Connected Then
+                        oFTPClient.Disconnect()
+                    End If
+                    oFTPClient = Nothing
+                End If
+            Catch ex As Exception
+            End Try
         End Try
     End Sub
 
@@ -804,13 +807,14 @@ exitpoint:
                     oFTPClient.CreateFolder(sOrdnerName)
                     oFTPClient.ChangeCurrentFolder(sOrdnerName)
                     oFTPClient.SendMultipleFiles(sArchiv & "\*", True, True)
+                    oFTPClient.ChangeToParentFolder()
                 Else
                     ' Sends every file that starts with the archive's base name, for example all
                     ' volume parts and the log.
                     sDateien = Directory.GetFiles(Path.GetDirectoryName(sArchiv), Path.GetFileNameWithoutExtension(sArchiv) & "*.*")
                     If sDateien.Length > 0 Then
-                        For Each sArchiv In sDateien
-                            oFTPClient.SendFile(sArchiv)
+                        For Each sDatei As String In sDateien
+                            oFTPClient.SendFile(sDatei)
                         Next
                     End If
                 End If
