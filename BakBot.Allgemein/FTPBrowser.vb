@@ -80,6 +80,7 @@ Public Class FTPBrowser
     '########################################################################################
     ' FTP-Instanz freigeben
     Private Sub FTPInstanzBeenden()
+        m_bVerbunden = False
         Try
             If Not m_oFTPClient Is Nothing Then
                 If m_oFTPClient.Connected Then
@@ -111,9 +112,9 @@ Public Class FTPBrowser
             m_oFTPClient.ChangeCurrentFolder(sOrdner)
             ' Aktuellen Ordner ausgeben
             m_sAktuellerOrdner = m_oFTPClient.GetCurrentFolder
-            ' Adds a ".." entry unless the server reports "\" as the current folder. Server
+            ' Adds a ".." entry unless the server reports "\" or "/" as the current folder. Server
             ' items follow after it.
-            If Me.m_sAktuellerOrdner <> "\" Then
+            If Me.m_sAktuellerOrdner <> "\" AndAlso Me.m_sAktuellerOrdner <> "/" Then
                 ' Ersten Eintrag für das ..-Verzeichnis erstellen
                 oOrdner = New DateiInfo()
                 oOrdner.sName = ".."

@@ -73,7 +73,7 @@ Public Class FensterTests
                          End Select
                      End Sub,
                      Sub(oFenster)
-                         ' Die Auswahl zeigt den Startordner auf dem Server ("..", a.txt, pub); eine Datei
+                         ' Die Auswahl zeigt den Startordner, die Wurzel des Servers, ohne ".." (a.txt, pub); eine Datei
                          ' zwei Ordner tiefer kommt relativ zum Anmeldeordner ins Paket
                          If TypeOf oFenster Is frmFTPAuswahl And oGezeigt.Count = 0 Then
                              Dim oListe As ListView = CType(Feld(oFenster, "oVerzeichnisLV"), ListView)
@@ -92,7 +92,7 @@ Public Class FensterTests
                          oFenster.Close()
                      End Sub)
         End Using
-        Assert.Equal(If(sTyp = "frmFTPAuswahl", {"3", sTyp}, {sTyp}), oGezeigt.Distinct)
+        Assert.Equal(If(sTyp = "frmFTPAuswahl", {"2", sTyp}, {sTyp}), oGezeigt.Distinct)
         If sTyp = "frmFTPAuswahl" Then Assert.Equal({"pub/docs/d1.txt"}, oFTPPaket.oDateien.Cast(Of BackupVorlageEintrag).Select(Function(o) o.sWert))
     End Sub
 
