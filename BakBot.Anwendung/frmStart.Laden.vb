@@ -487,6 +487,7 @@ Partial Public Class frmStart
                 End If
                 sTraceZeile = frTextDatei.ReadLine()
             Loop
+            m_iSpiegelungenTracedateiLaenge = fsTextDatei.Position
             oMirrorLogListView.LetztesElementSichtbar()
         Catch ioError As IOException
             ' Reset so that the next successful read starts over at offset 0.
