@@ -12,6 +12,7 @@ Public Class frmFTPAuswahl
         oFrm.m_oBrowser = New Allgemein.FTPBrowser(oFTPPaket.oFTPServer)
         oFrm.ShowDialog()
         oFrm.m_oBrowser.BrowserBeenden()
+        oFrm.Dispose()
     End Sub
 
     Private Sub frmFTPAuswahl_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -30,11 +30,12 @@ Public Class frmPasswort
 
     ''' <summary>Dialogfeld öffnen, Passwort holen und zurückgeben</summary>
     Public Shared Function PasswortHolen() As String
-        Dim pf As New frmPasswort
-        pf.ShowDialog()
-        ' Cancel, the close box and Escape all leave m_sPasswort empty, so an empty string means
-        ' no password was accepted. The ShowDialog result is not checked.
-        Return pf.m_sPasswort
+        Using pf As New frmPasswort
+            pf.ShowDialog()
+            ' Cancel, the close box and Escape all leave m_sPasswort empty, so an empty string means
+            ' no password was accepted. The ShowDialog result is not checked.
+            Return pf.m_sPasswort
+        End Using
     End Function
 
     ''' <summary>Initialisierungen</summary>

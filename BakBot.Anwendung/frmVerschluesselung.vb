@@ -19,6 +19,7 @@ Public Class frmVerschluesselung
         If bVerschluesseln Then oFrm.Text = ResString("CryptTitle") Else oFrm.Text = ResString("DecryptTitle")
         oFrm.btnStart.Text = oFrm.Text
         oFrm.ShowDialog()
+        oFrm.Dispose()
     End Sub
 
     Private Sub frmVerschluesselung_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
