@@ -122,6 +122,16 @@ Public Class ArchivTests
         Assert.Equal({"Anderer(2024_01_01-10_00).zip", "Job(2024_01_02-10_00).zip", "Job(2024_01_03-10_00).log", "Job(2024_01_03-10_00).zip"},
                      Directory.GetFiles(m_sServerOrdner).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
         Assert.Equal("NEU", File.ReadAllText(Path.Combine(m_sServerOrdner, "Job(2024_01_03-10_00).zip")))
+
+        ' Ein Ordner-Archiv: gezählt und gelöscht wird neben dem neuen Ordner, nicht darin
+        Dim sOrdnerArchiv As String = Path.Combine(m_sOrdner, "ziel", "Job(2024_01_04-10_00)")
+        Datei(Path.Combine(sOrdnerArchiv, "a.txt"))
+        Using FtpServerStarten()
+            Call New Controller().ArchivAnFTPServerUebertragen(sOrdnerArchiv, "Job", Server(), 1)
+        End Using
+        Assert.Equal({"Anderer(2024_01_01-10_00).zip", "Job(2024_01_04-10_00)"},
+                     Directory.GetFileSystemEntries(m_sServerOrdner).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
+        Assert.True(File.Exists(Path.Combine(m_sServerOrdner, "Job(2024_01_04-10_00)", "a.txt")))
     End Sub
 
     <Fact>

@@ -108,6 +108,8 @@ Public Class EngineTests
             Assert.Single(Directory.GetFiles(m_sArchiv, "*.log"))
             ' Ein Vorlagen-Eintrag mit Registry-Wert als Platzhalter
             Assert.Equal("Wert A/x", BakBotVariable.EintragAufloesen("[HKEY_CURRENT_USER\Software\BakBotTest\Unter\Text]/x"))
+            ' Eine nie geschlossene Klammer bleibt mit dem Rest des Eintrags stehen
+            Assert.Equal("/daten[alt/x", BakBotVariable.EintragAufloesen("/daten[alt/x"))
         Finally
             Registry.CurrentUser.DeleteSubKeyTree("Software\BakBotTest", False)
         End Try

@@ -60,7 +60,7 @@ Public Class FensterTests
                              Case "frmPasswort" : frmPasswort.PasswortHolen()
                              Case "frmService" : frmService.ServiceKonfigurieren(New ServiceConfig)
                              Case "frmFTPServer" : frmFTPServer.FTPServerKonfigurieren(New FTPServer)
-                             Case "frmBackupVorlagen" : frmBackupVorlagen.VorlagenVerwalten(New BackupVorlagen)
+                             Case "frmBackupVorlagen" : Assert.Null(frmBackupVorlagen.VorlagenVerwalten(New BackupVorlagen)) ' Schließen verwirft wie Abbrechen
                              Case "frmBackupVorlageEintrag" : frmBackupVorlageEintrag.EintragHinzufuegen(BackupVorlageEintrag.BackupVorlageEintragTyp.Datei)
                              Case "frmBackupVorlAuswahl" : frmBackupVorlAuswahl.VorlageHolen(New BackupVorlagen)
                              Case "frmLogsAuswahl" : frmLogsAuswahl.HoleLogs(True, True, True)
@@ -151,6 +151,21 @@ Public Class FensterTests
                 oFenster.Dispose()
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Ein Registry-Schlüssel einer Vorlage kommt in das Paket mit dem Namen der Vorlage, auch
+    ''' wenn ein einzelner Schlüssel so heißt; beim Holen des Backup-Pakets bleiben beide erhalten.
+    ''' </summary>
+    <Fact>
+    Public Sub VorlagenschluesselKommtInsGleichnamigePaket()
+        Dim oPaket As New BackupPaket
+        oPaket.RegistryPaketHinzufuegen(New RegistryPaket("Office"))
+        Dim oTreeView As New RegistryPaketeTreeView
+        oTreeView.Initialisieren(oPaket)
+        oTreeView.SchluesselHinzufuegen("Office", "HKEY_CURRENT_USER\Software\Office")
+        Assert.Equal({"Office: HKEY_CURRENT_USER\Software\Office", "Office: Office"},
+                     oTreeView.BackupPaketHolen.oRegistryPakete.Select(Function(o) o.sName & ": " & String.Join(", ", o.oSchluessel)))
     End Sub
 
     ''' <summary>

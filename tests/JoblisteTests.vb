@@ -17,5 +17,10 @@ Public Class JoblisteTests
         oLV.Init()
         oLV.Anzeigen(oJobs)
         Assert.EndsWith(oJob.NaechsteAusfuehrungErmitteln.ToString(" HH:mm"), oLV.Items(0).SubItems(1).Text)
+        ' Mit gewähltem Job bietet das Kontextmenü alle Einträge an, auch Speichern
+        oLV.CreateControl()
+        oLV.JobAuswaehlen(oJob)
+        GetType(ContextMenu).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oLV.ContextMenu, {EventArgs.Empty})
+        Assert.All(oLV.ContextMenu.MenuItems.Cast(Of MenuItem), Sub(oEintrag) Assert.True(oEintrag.Visible))
     End Sub
 End Class
