@@ -1806,7 +1806,7 @@ Partial Public Class frmStart
         'txtFTPPort
         '
         resources.ApplyResources(Me.txtFTPPort, "txtFTPPort")
-        Me.txtFTPPort.Maximum = New Decimal(New Integer() {60000, 0, 0, 0})
+        Me.txtFTPPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.txtFTPPort.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.txtFTPPort.Name = "txtFTPPort"
         Me.oHelpProvider.SetShowHelp(Me.txtFTPPort, CType(resources.GetObject("txtFTPPort.ShowHelp"), Boolean))
@@ -1839,7 +1839,7 @@ Partial Public Class frmStart
         'txtHttpPort
         '
         resources.ApplyResources(Me.txtHttpPort, "txtHttpPort")
-        Me.txtHttpPort.Maximum = New Decimal(New Integer() {60000, 0, 0, 0})
+        Me.txtHttpPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.txtHttpPort.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.txtHttpPort.Name = "txtHttpPort"
         Me.oHelpProvider.SetShowHelp(Me.txtHttpPort, CType(resources.GetObject("txtHttpPort.ShowHelp"), Boolean))
@@ -2034,7 +2034,7 @@ Partial Public Class frmStart
         'txtSMTPPort
         '
         resources.ApplyResources(Me.txtSMTPPort, "txtSMTPPort")
-        Me.txtSMTPPort.Maximum = New Decimal(New Integer() {60000, 0, 0, 0})
+        Me.txtSMTPPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.txtSMTPPort.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.txtSMTPPort.Name = "txtSMTPPort"
         Me.oHelpProvider.SetShowHelp(Me.txtSMTPPort, CType(resources.GetObject("txtSMTPPort.ShowHelp"), Boolean))
