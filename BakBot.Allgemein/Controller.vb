@@ -662,9 +662,9 @@ exitpoint:
         If Path.IsPathRooted(sDatei) Then
             Return sDatei
         Else
-            Dim sTemp As String = Path.Combine(sApplikationsverzeichnis, sDatei)
-            If File.Exists(sTemp) Then
-                Return sTemp
+            Dim sProgrammordnerDatei As String = Path.Combine(sApplikationsverzeichnis, sDatei)
+            If File.Exists(sProgrammordnerDatei) Then
+                Return sProgrammordnerDatei
             Else
                 Return sDatei
             End If
