@@ -114,8 +114,8 @@ Public Class Tool
 
     ''' <summary>
     ''' Polls every 100 ms. The timeout is in milliseconds and rounds to whole polls, with at
-    ''' least one: 250 gives CLng(2.5) = 2 polls. Any state other than Running ends the wait
-    ''' with True.
+    ''' least one: 250 gives CLng(2.5) = 2 polls. The wait ends with True once the thread has
+    ''' ended. A thread that sleeps, waits or runs in the background still counts as alive.
     ''' </summary>
     Public Shared Function WaitForThreadToEnd(ByRef oThread As Threading.Thread, ByVal nWaitTimeout As Long) As Boolean
         Dim bSuccess As Boolean = True
@@ -125,7 +125,7 @@ Public Class Tool
             nWaitTimeout = 100
         End If
         nWaitLoops = CLng(nWaitTimeout / 100)
-        While oThread.ThreadState = Threading.ThreadState.Running
+        While oThread.IsAlive
             Threading.Thread.Sleep(100)
             nWaitLoops = nWaitLoops - 1
             If nWaitLoops <= 0 Then

@@ -143,6 +143,24 @@ Public Class EngineTests
         Dim oStatus As JobStatus = Ausfuehren(oFehler)
         Assert.Equal(JobStatusZustand.Beendet, oStatus.Zustand)
         Assert.Equal(3L, oStatus.iErgebnis)
+
+        ' Wird der Job beim Beenden nicht binnen 2 Sekunden fertig, steht er als abgebrochen im Status
+        Dim oLang As Job = NeuerJob("LangerJob", ArchivFormat.Extern)
+        oLang.sProgramm = Skript("lang.sh", "sleep 5")
+        Dim oController As Controller = BBAnwendung.GetInstance.oController
+        Dim oThreads As New JobThreads(oController)
+        oThreads.NeuenThreadErzeugen(oLang, Now, True)
+        Threading.Thread.Sleep(1000)
+        oThreads.AlleBeenden()
+        Dim oListe As New JobStatusListe
+        oController.JobStatusListeLesen(oListe)
+        Assert.Equal(JobStatusZustand.Abgebrochen, oListe.Cast(Of JobStatus).First(Function(o) o.sName = "LangerJob").Zustand)
+        ' Der Job läuft weiter, bis das Programm endet
+        Dim dtEnde As Date = Now.AddSeconds(30)
+        Do
+            Threading.Thread.Sleep(100)
+            oController.JobStatusListeLesen(oListe)
+        Loop Until Now > dtEnde OrElse oListe.Cast(Of JobStatus).First(Function(o) o.sName = "LangerJob").Zustand = JobStatusZustand.Beendet
     End Sub
 
     <Fact>
