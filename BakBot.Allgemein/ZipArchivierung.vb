@@ -27,6 +27,7 @@ Public Class ZipArchivierung
     Public sBeschreibung As String = ""
     Dim m_bNurMitArchivBit As Boolean = False
     Dim m_bArchivBitLoeschen As Boolean = False
+    Dim m_oArchivBitDateien As New List(Of Xceed.FileSystem.AbstractFile)
     Dim m_sFtpOrdner As String
 
     ''' <summary>
@@ -211,6 +212,9 @@ Public Class ZipArchivierung
         If Not m_oZipArchiv Is Nothing Then
             m_oZipArchiv.EndUpdate()
         End If
+        For Each oDatei As Xceed.FileSystem.AbstractFile In m_oArchivBitDateien
+            ArchivBitLoeschen(oDatei)
+        Next
     End Sub
     ''' <summary>
     ''' Maps a disk folder to a zip folder with the same path minus its root, creating missing
@@ -312,10 +316,10 @@ Public Class ZipArchivierung
                 nBytes = oStreamQuell.Read(m_Puffer, 0, m_Puffer.Length)
             End While
             Call oStreamZiel.Flush()
-            ' The mark is cleared only after the data is written, so a file that fails keeps
-            ' its mark.
+            ' The mark is cleared only after EndUpdate has written the archive, so a file that
+            ' fails, or an archive that is never written, keeps its mark.
             If m_bArchivBitLoeschen Then
-                ArchivBitLoeschen(oDateiSystemDatei)
+                m_oArchivBitDateien.Add(oDateiSystemDatei)
             End If
             LogSchreiben(" " & ResString("LogOk"), True)
             m_nAnzahlDateien = m_nAnzahlDateien + 1
