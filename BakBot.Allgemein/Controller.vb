@@ -686,14 +686,14 @@ exitpoint:
     End Function
 
     ''' <summary>
-    ''' Drops the last extension and then everything from the first dot. Example:
-    ''' "BakBot(Tue).zip.001" gives "BakBot(Tue).zip", then "BakBot(Tue)".
+    ''' Drops everything after the last closing bracket, the timestamp's. Example:
+    ''' "BakBot.Tag(Tue).zip.001" gives "BakBot.Tag(Tue)".
     ''' </summary>
     Private Function ArchivNameVonDatei(sDatei As String) As String
-        sDatei = Path.GetFileNameWithoutExtension(sDatei)
-        Dim p As Integer = sDatei.IndexOf("."c)
+        sDatei = Path.GetFileName(sDatei)
+        Dim p As Integer = sDatei.LastIndexOf(")"c)
         If p >= 0 Then
-            Return sDatei.Substring(0, p)
+            Return sDatei.Substring(0, p + 1)
         Else
             Return sDatei
         End If

@@ -892,10 +892,10 @@ Public Class JobThread
 
     Private Function ArchivNameVonDatei(ByVal sDatei As String) As String
 
-        sDatei = Path.GetFileNameWithoutExtension(sDatei)
-        Dim pos As Integer = sDatei.IndexOf("."c)
+        sDatei = Path.GetFileName(sDatei)
+        Dim pos As Integer = sDatei.LastIndexOf(")"c)
         If pos >= 0 Then
-            Return sDatei.Substring(0, pos)
+            Return sDatei.Substring(0, pos + 1)
         End If
         Return sDatei
 
@@ -923,9 +923,9 @@ Public Class JobThread
                 m_oJob.sArchivPfadAbsolut, m_oJob.sName & "(*.*")
             For Each sDatei In sDateiListe
                 If Path.GetExtension(sDatei).ToUpper <> ".LOG" Then
-                    ' All files of one run reduce to one key. Example: "Name(stamp).zip.log"
-                    ' becomes "Name(stamp).zip" and then "Name(stamp)". The timestamp contains
-                    ' no dot, so the first dot follows the closing bracket.
+                    ' All files of one run reduce to one key. Example: "Name(stamp).7z.001"
+                    ' becomes "Name(stamp)". The key ends at the timestamp's closing bracket,
+                    ' so a dot or a bracket in the job name stays in it.
                     sGefunden = ArchivNameVonDatei(sDatei)
                     ' sVorhanden is re-sorted after every insert so that BinarySearch stays
                     ' valid. The name keeps its case: it is the deletion pattern below, and

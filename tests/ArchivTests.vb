@@ -132,6 +132,15 @@ Public Class ArchivTests
         Assert.Equal({"Anderer(2024_01_01-10_00).zip", "Job(2024_01_04-10_00)"},
                      Directory.GetFileSystemEntries(m_sServerOrdner).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
         Assert.True(File.Exists(Path.Combine(m_sServerOrdner, "Job(2024_01_04-10_00)", "a.txt")))
+
+        ' Ein Punkt im Jobnamen bleibt Teil des Archivnamens
+        Datei(Path.Combine(m_sServerOrdner, "Job.Tag(2024_01_01-10_00).zip"))
+        Dim sPunktArchiv As String = Datei(Path.Combine(m_sOrdner, "ziel", "Job.Tag(2024_01_02-10_00).zip"))
+        Using FtpServerStarten()
+            Call New Controller().ArchivAnFTPServerUebertragen(sPunktArchiv, "Job.Tag", Server(), 1)
+        End Using
+        Assert.False(File.Exists(Path.Combine(m_sServerOrdner, "Job.Tag(2024_01_01-10_00).zip")))
+        Assert.True(File.Exists(Path.Combine(m_sServerOrdner, "Job.Tag(2024_01_02-10_00).zip")))
     End Sub
 
     <Fact>

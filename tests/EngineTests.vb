@@ -165,7 +165,7 @@ Public Class EngineTests
 
     <Fact>
     Public Sub NurDieNeuestenArchiveBleiben()
-        Dim oJob As Job = NeuerJob("Behalten", ArchivFormat.Zip)
+        Dim oJob As Job = NeuerJob("Behalten.Tag", ArchivFormat.Zip)
         oJob.nAnzahlArchive = 2
         Dim dtLaeufe() As Date = {Now.AddMinutes(-30), Now.AddMinutes(-20), Now.AddMinutes(-10)}
         For Each dt As Date In dtLaeufe
@@ -174,7 +174,7 @@ Public Class EngineTests
         Dim sDateien() As String = Directory.GetFiles(m_sArchiv).Select(Function(s) Path.GetFileName(s)).ToArray
         Assert.Equal(2, sDateien.Count(Function(s) s.EndsWith(".zip")))
         Assert.DoesNotContain(sDateien, Function(s) s.Contains(dtLaeufe(0).ToString("yyyy_MM_dd-HH_mm")))
-        Assert.Contains("Behalten(" & dtLaeufe(2).ToString("yyyy_MM_dd-HH_mm") & ").zip", sDateien)
+        Assert.Contains("Behalten.Tag(" & dtLaeufe(2).ToString("yyyy_MM_dd-HH_mm") & ").zip", sDateien)
     End Sub
 
     ''' <summary>
