@@ -8,6 +8,7 @@ Imports System.Xml
 ''' <summary>
 ''' Klasse zur Verwaltung eines FTP-Archivierungspakets</summary>
 Public Class FTPPaket
+    Implements IComparable
 
     ' FTP-Server
     Public oFTPServer As FTPServer
@@ -31,6 +32,12 @@ Public Class FTPPaket
             Return (Me.oDateien.Count > 0)
         End Get
     End Property
+
+    '#####################################################################################
+    ' Nach der Serveradresse vergleichen, für FTPPakete.Sortieren
+    Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+        Return String.Compare(Me.oFTPServer.Bezeichnung, CType(obj, FTPPaket).oFTPServer.Bezeichnung)
+    End Function
 
     '#####################################################################################
     ' Als XML-Element zurückgeben

@@ -58,6 +58,13 @@ Public Class JobXmlTests
         Assert.Equal({"HKEY_CURRENT_USER\Software\A", "HKEY_CURRENT_USER\Software\B"}, oGeladen.oBackupPaket.oRegistryPakete(0).oSchluessel)
         Assert.True(oGeladen.oBackupPaket.oRegistryPakete(1).bEinfach)
         Assert.Equal(oJob.NaechsteAusfuehrungErmitteln(), oGeladen.NaechsteAusfuehrungErmitteln())
+
+        ' FTP-Pakete lassen sich nach der Serveradresse sortieren
+        For Each sAdresse As String In {"ftp.b", "ftp.a"}
+            oGeladen.oBackupPaket.oFTPPakete.Add(New FTPPaket).oFTPServer.sAdresse = sAdresse
+        Next
+        oGeladen.oBackupPaket.oFTPPakete.Sortieren()
+        Assert.Equal({"127.0.0.1", "ftp.a", "ftp.b"}, oGeladen.oBackupPaket.oFTPPakete.Cast(Of FTPPaket).Select(Function(o) o.oFTPServer.sAdresse))
     End Sub
 
 End Class
