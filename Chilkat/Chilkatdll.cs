@@ -11,6 +11,7 @@ namespace Chilkat
         /// without a null check, so a wrapper whose allocation failed fails only when first used.
         /// </summary>
         private unsafe ClsEmail *m_email;
+        private bool m_owned;
 
         /// <summary>
         /// Wraps a native email handle handed back by another call, such as Clone or
@@ -43,6 +44,7 @@ namespace Chilkat
                     }
                 }
                 m_email = impl;
+                m_owned = true;
             }
         }
 
@@ -66,16 +68,23 @@ namespace Chilkat
                 }
             }
             m_email = impl;
+            m_owned = true;
         }
 
         /// <summary>
-        /// Releases nothing. The native object is never freed by this wrapper, either here or when
-        /// a using block exits.
+        /// Frees the native block that this wrapper allocated, here or when a using block exits. A
+        /// handle adopted from another call is left to its owner.
         /// </summary>
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            // Frees only the block this wrapper allocated itself. An adopted handle stays
+            // with its owner.
+            if (m_owned && m_email != null) {
+                Module1.delete((void *)m_email);
+                m_email = null;
+            }
         }
 
         /// <summary>
@@ -689,6 +698,7 @@ namespace Chilkat
     public class Xml : IDisposable
     {
         private unsafe ClsXml *m_xml;
+        private bool m_owned;
 
         /// <summary>
         /// Adopts an existing node handle, used by the navigation methods below. No copy is made.
@@ -716,12 +726,19 @@ namespace Chilkat
                 }
             }
             m_xml = impl;
+            m_owned = true;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            // Frees only the block this wrapper allocated itself. An adopted handle stays
+            // with its owner.
+            if (m_owned && m_xml != null) {
+                Module1.delete((void *)m_xml);
+                m_xml = null;
+            }
         }
 
         public unsafe void *GetImplementation()
@@ -1026,6 +1043,7 @@ namespace Chilkat
     public class Cert : IDisposable
     {
         private unsafe ClsCert *m_cert;
+        private bool m_owned;
 
         public unsafe Cert(void *impl)
         {
@@ -1049,12 +1067,19 @@ namespace Chilkat
                 }
             }
             m_cert = impl;
+            m_owned = true;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            // Frees only the block this wrapper allocated itself. An adopted handle stays
+            // with its owner.
+            if (m_owned && m_cert != null) {
+                Module1.delete((void *)m_cert);
+                m_cert = null;
+            }
         }
 
         public unsafe void *GetImplementation()
@@ -1147,6 +1172,7 @@ namespace Chilkat
     public class CertStore : IDisposable
     {
         private unsafe ClsCertStore *m_cs;
+        private bool m_owned;
 
         public unsafe CertStore(void *impl)
         {
@@ -1168,12 +1194,19 @@ namespace Chilkat
                 }
             }
             m_cs = impl;
+            m_owned = true;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            // Frees only the block this wrapper allocated itself. An adopted handle stays
+            // with its owner.
+            if (m_owned && m_cs != null) {
+                Module1.delete((void *)m_cs);
+                m_cs = null;
+            }
         }
 
         public unsafe void *GetImplementation()
@@ -1432,6 +1465,7 @@ namespace Chilkat
     public class Crypt : IDisposable
     {
         private unsafe ClsCrypt *m_crypt;
+        private bool m_owned;
 
         public unsafe Crypt(void *impl)
         {
@@ -1455,12 +1489,19 @@ namespace Chilkat
                 }
             }
             m_crypt = impl;
+            m_owned = true;
         }
 
-        public virtual void Dispose()
+        public unsafe virtual void Dispose()
         {
             // Called by object user to explicitly dispose of resources.
             // Plus when a using statement exits.
+            // Frees only the block this wrapper allocated itself. An adopted handle stays
+            // with its owner.
+            if (m_owned && m_crypt != null) {
+                Module1.delete((void *)m_crypt);
+                m_crypt = null;
+            }
         }
 
         /// <summary>

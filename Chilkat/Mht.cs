@@ -8,6 +8,7 @@ namespace Chilkat {
 
 		//    Internal member variables
 		private unsafe ClsMht *m_mht;
+		private bool m_owned;
 
 
 		// 
@@ -47,10 +48,17 @@ namespace Chilkat {
 			}
 			// The assignment is reached only after a construction that did not throw.
 			m_mht = impl;
+			m_owned = true;
 		}
 
 		// Dispose method
-		public virtual void Dispose() {
+		public unsafe virtual void Dispose() {
+			// Frees only the block this wrapper allocated itself. An adopted handle stays
+			// with its owner.
+			if (m_owned && m_mht != null) {
+				Module1.delete((void *)m_mht);
+				m_mht = null;
+			}
 		}
 
 		// GetImplementation is used internally only, but it is public anyway.

@@ -7,6 +7,7 @@ namespace Chilkat;
 public class StringArray : IDisposable
 {
 	private unsafe ClsStringArray* m_strings;
+	private bool m_owned;
 
 	public unsafe ClsStringArray* GetImplementation()
 	{
@@ -43,6 +44,7 @@ public class StringArray : IDisposable
 			}
 		}
 		m_strings = strings;
+		m_owned = true;
 	}
 
 	/// <summary>
@@ -78,10 +80,18 @@ public class StringArray : IDisposable
 			}
 		}
 		m_strings = strings;
+		m_owned = true;
 	}
 
-	public virtual void Dispose()
+	public unsafe virtual void Dispose()
 	{
+		// Frees only the block this wrapper allocated itself. An adopted handle stays with its
+		// owner.
+		if (m_owned && m_strings != null)
+		{
+			Module1.delete(m_strings);
+			m_strings = null;
+		}
 	}
 
 	/// <summary>

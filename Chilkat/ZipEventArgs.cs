@@ -178,11 +178,12 @@ namespace Chilkat {
 	}
 
     /// <summary>
-    /// Wraps the native ClsZ object. Its Dispose releases nothing.
+    /// Wraps the native ClsZ object. Its Dispose frees only a block it allocated itself.
     /// </summary>
     public class UnixCompress : IDisposable {
 		//    Internal member variables
 		private unsafe ClsZ *m_z;
+		private bool m_owned;
 
 		/// <summary>
 		/// Adopts the given pointer without copying it or taking ownership.
@@ -215,10 +216,17 @@ namespace Chilkat {
 			}
 			// m_z is null when the allocation fails.
 			m_z = impl;
+			m_owned = true;
 		}
 
 		// Dispose method
-		public virtual void Dispose() {
+		public unsafe virtual void Dispose() {
+			// Frees only the block this wrapper allocated itself. An adopted handle stays
+			// with its owner.
+			if (m_owned && m_z != null) {
+				Module1.delete((void *)m_z);
+				m_z = null;
+			}
 		}
 
 		// GetImplementation is used internally only, but it is public anyway.
